@@ -144,6 +144,7 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 			// 
 			this.exitMenuItem.Index = 1;
 			this.exitMenuItem.Text = "E&xit";
+			this.exitMenuItem.Click += new System.EventHandler(this.exitMenuItem_Click);
 			// 
 			// helpMenuItem
 			// 

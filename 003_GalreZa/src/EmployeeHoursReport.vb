@@ -90,13 +90,13 @@ Public Class EmployeeHoursReport
 		Finally
 			' Released in Finally so the Outlook objects are freed even when the loop throws.
 			If (Not (objItemsColl Is Nothing)) Then
-				Runtime.InteropServices.Marshal.ReleaseComObject(objItemsColl)
+				ReleaseComObject(objItemsColl)
 			End If
 			If (Not (objSelection Is Nothing)) Then
-				Runtime.InteropServices.Marshal.ReleaseComObject(objSelection)
+				ReleaseComObject(objSelection)
 			End If
 			If (Not (objFolder Is Nothing)) Then
-				Runtime.InteropServices.Marshal.ReleaseComObject(objFolder)
+				ReleaseComObject(objFolder)
 			End If
 		End Try
 	End Function

@@ -499,9 +499,7 @@ Public Class Incident
     End Function
 
     Public Function GetEmailOfSender() As String
-        Dim objCopy As MailItem
-        objCopy = Global.GalreZa.OutlookItem.Create(gOutlookApp.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olMailItem))
-        Return objCopy.SenderName
+        Return mMailItem.SenderName
     End Function
 
     Private Function MailItemTagged() As Boolean
@@ -567,8 +565,8 @@ Public Class Incident
 
     Public Sub MoveMailItem(ByRef pobjMAPISession As Interop.MAPI.Session, ByVal pobjFolder As Microsoft.Office.Interop.Outlook.MAPIFolder)
         Dim objDestination As Microsoft.Office.Interop.Outlook.MAPIFolder
-        Dim objMailItem As Microsoft.Office.Interop.Outlook.MailItem
-        Dim objMailItemTagged As MailItem
+        Dim objMailItem As Object
+        Dim objMailItemTagged As OutlookItem
 
         Try
             'Exchange issues means that we have to re-obtain the properties for the mailItem from pobjMAPISession.
@@ -578,7 +576,7 @@ Public Class Incident
             ' not taken from the stored references.
             objMailItem = gOutlookApp.Session.GetItemFromID(OutlookItem.EntryID, OutlookItem.Parent.StoreID)
 
-            objMailItemTagged = New MailItem(objMailItem)
+            objMailItemTagged = Global.GalreZa.OutlookItem.Create(objMailItem)
 
             objMailItemTagged.Move(objDestination)
             Try

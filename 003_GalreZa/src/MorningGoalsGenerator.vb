@@ -425,15 +425,14 @@ Public Class MorningGoalsGenerator
 
 
     Private Function InsertTextToOldEmail(ByVal pEmail As String, ByVal pOldEmail As String) As String
-        ' Without Singleline, the greedy ".*" runs to the last ">" on the BODY tag's line. The
-        ' report is inserted one character past that match.
-        Dim regexObj As Regex = New Regex("<BODY.*>", RegexOptions.IgnoreCase)
+        ' The match ends at the BODY tag's own ">"; the report is inserted right after it.
+        Dim regexObj As Regex = New Regex("<BODY[^>]*>", RegexOptions.IgnoreCase)
         Dim matchResults As Match = regexObj.Match(pOldEmail)
 
         If matchResults.Success Then
             ' get the index of the ">" and insert the MG.
             ' add the orginal email.
-            Return pOldEmail.Insert(matchResults.Index + matchResults.Length + 1, pEmail)
+            Return pOldEmail.Insert(matchResults.Index + matchResults.Length, pEmail)
         Else
             ' have no BODY tag. no top posting.
             Return Nothing
@@ -470,8 +469,8 @@ Public Class MorningGoalsGenerator
                 If i = 0 Then
                     For Each currDataTable As DataTable In ds.Tables
                         Dim currDataTableName As String = currDataTable.TableName.ToString()
-                        ' If Value in the column is contained in the matched datatable then it will form the subfolders group
-                        If currDataTable.TableName.EndsWith(CStr(summaryRowItem("FolderName"))) Then
+                        ' A table belongs to the folder when its name is the folder name or ends with "/" and it
+                        If currDataTable.TableName = CStr(summaryRowItem("FolderName")) OrElse currDataTable.TableName.EndsWith("/" & CStr(summaryRowItem("FolderName"))) Then
                             parseTableIntoXml(ds, currDataTable, xmldoc, folderHeader)
                         End If
                     Next

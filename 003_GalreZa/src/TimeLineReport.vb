@@ -14,9 +14,9 @@ Public Class TimeLineReport
             Dim drowROITimeLine As TimeLineDataSet = New TimeLineDataSet
 
             'recupera i dati dalle cartelle di zsSummary
-            Dim destDate As Date = Now
-            ' The first release starts from the current time, so every end date is projected
-            ' forward from now.
+            Dim destDate As Date = dateStart
+            ' The first release starts from the chosen date, so every end date is projected
+            ' forward from it.
             FillTimeLineDataSet(destDate, drowROITimeLine)
 
             'open excel
@@ -300,7 +300,7 @@ Public Class TimeLineReport
         ' Prepare Header
         For lngMonth = 1 To numberOfMonths
             Dim r As Microsoft.Office.Interop.Excel.Range = ExcelWrapper.GetRange(lngColumn, lngRow, sheet)
-            r.Value = startDate
+            r.Value = startDate.AddMonths(CInt(lngMonth - 1))
             r.NumberFormat = "mmm-yy"
             lngRow = lngRow + 4
         Next

@@ -57,10 +57,10 @@ Friend Class Tutorial
                     ' Next on the last page closes the wizard, the same as Finish.
                     wizard.Close()
                 End If
-            Case Buttons.Finish
+            Case Buttons.Cancel
                 wizard.Close()
                 'check the current page, if last finish if not show the next one.
-            Case Buttons.Back
+            Case Buttons.Previous
                 ' Back on the first page closes the wizard instead of doing nothing.
                 If TypeOf e.CurrentPage Is Welcome Then
                     wizard.Close()

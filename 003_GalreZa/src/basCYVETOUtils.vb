@@ -250,7 +250,7 @@ Module basCYVETOUtils
         ' get no row.
         For intEvery = 1 To pItems.Count
             ' Loop that runs throught the Outlook items in the folder
-            If TypeOf pItems.item(intEvery) Is MailItem Or TypeOf pItems.item(intEvery) Is PostItem Then
+            If TypeOf pItems.item(intEvery) Is Microsoft.Office.Interop.Outlook.MailItem Or TypeOf pItems.item(intEvery) Is Microsoft.Office.Interop.Outlook.PostItem Then
                 Dim strAssignedBy As String
 
                 If pItems.item(intEvery).UserProperties("AllocatedTo") Is Nothing Then
@@ -448,10 +448,10 @@ Module basCYVETOUtils
 
         'Delete log, morning goals selections files
         If File.Exists(Configuration.LoggingFileName) Then File.Delete(Configuration.LoggingFileName)
-        ' This is the saved morning goals selection and is removed so the next start has no prior
-        ' selection.
-        Dim strMorningGoalsFile As String = appPath + "MorningGoalsCheck.xml"
-        If File.Exists(strMorningGoalsFile) Then File.Delete(strMorningGoalsFile)
+        ' These are the saved local and public morning goals selections and are removed so the next
+        ' start has no prior selection.
+        If File.Exists(appPath + "MorningGoalsLocalCheck.xml") Then File.Delete(appPath + "MorningGoalsLocalCheck.xml")
+        If File.Exists(appPath + "MorningGoalsPublicCheck.xml") Then File.Delete(appPath + "MorningGoalsPublicCheck.xml")
     End Sub
 
 End Module

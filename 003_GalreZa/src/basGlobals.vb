@@ -122,6 +122,11 @@ Module basGlobals
         End Try
 	End Sub
 
+    ' Releases a COM object; Nothing and managed objects are left to the garbage collector.
+    Public Sub ReleaseComObject(ByVal pObject As Object)
+        If pObject IsNot Nothing AndAlso Runtime.InteropServices.Marshal.IsComObject(pObject) Then Runtime.InteropServices.Marshal.ReleaseComObject(pObject)
+    End Sub
+
 #End Region
 
 #Region " Conversion functions "

@@ -836,7 +836,7 @@ Public Class eXtremeEmails
     End Sub
 
     Private Sub cleanExcel(ByVal excelapp As Excel.Application)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(excelapp)
+        ReleaseComObject(excelapp)
         excelapp = Nothing
         ' Collects so that other wrappers created during the export, such as workbooks and ranges,
         ' are released as well.

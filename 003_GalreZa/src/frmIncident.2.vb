@@ -93,7 +93,7 @@ Partial Friend Class frmIncident
     End Sub
 
     Private Sub SetDefaultValues()
-        chkSendReply.Checked = SendReply
+        chkSendReply.Checked = Configuration.SendReply
         cmbStatus.Text = "To Do"
         If cmbPriority.Items.Count > 0 Then
             ' Items.Count / 2 is a Double and Convert.ToInt16 rounds half to even, so 5 items give
@@ -466,13 +466,11 @@ Partial Friend Class frmIncident
         strLogFilePath = GetLogFilePath()
 
         If Not File.Exists(strLogFilePath) Then
-            ' The path must contain a backslash. With none, LastIndexOf returns -1 and Substring
-            ' throws.
-            If Not Directory.Exists(strLogFilePath.Substring(0, strLogFilePath.LastIndexOf("\"))) Then
-                If MessageBox.Show("You have selected to log your incidents to " & strLogFilePath.Substring(0, strLogFilePath.LastIndexOf("\")) & vbCrLf & _
+            If Not Directory.Exists(Path.GetDirectoryName(Path.GetFullPath(strLogFilePath))) Then
+                If MessageBox.Show("You have selected to log your incidents to " & Path.GetDirectoryName(Path.GetFullPath(strLogFilePath)) & vbCrLf & _
                     "This folder does not exist.  Do you want to create it? ", strProductName & " - Create Directory", _
                     MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
-                    Directory.CreateDirectory(strLogFilePath.Substring(0, strLogFilePath.LastIndexOf("\")))
+                    Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(strLogFilePath)))
                 Else
                     MessageBox.Show("The log file has not been created.", strProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' If the user declines to create the folder, nothing is logged for this
@@ -506,7 +504,7 @@ Partial Friend Class frmIncident
         Catch ex As Exception
             Beep()
 
-            File.Copy(strLogFilePath, strLogFilePath & ".old")
+            File.Copy(strLogFilePath, strLogFilePath & ".old", True)
             File.Delete(strLogFilePath)
 
             objLogFile = New eXtremeEmailLogFile()

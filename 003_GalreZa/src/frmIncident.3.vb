@@ -153,10 +153,10 @@ Partial Friend Class frmIncident
       ' True is still returned.
       If Not .SenderName = String.Empty Then
         Try
-          If TypeOf pOutlookItem Is Outlook.MailItem Then
-            objReplyEmail = CType(pOutlookItem, Outlook.MailItem).ReplyAll
-          ElseIf TypeOf pOutlookItem Is Outlook.PostItem Then
-            objReplyEmail = CType(pOutlookItem, Outlook.PostItem).Reply
+          If TypeOf pOutlookItem Is MailItem Then
+            objReplyEmail = CType(pOutlookItem, MailItem).ReplyAll
+          ElseIf TypeOf pOutlookItem Is PostItem Then
+            objReplyEmail = CType(pOutlookItem, PostItem).Reply
           End If
         Catch ex As System.Exception
           ' This matches the exact message text raised for Outbox items. Any other exception
@@ -386,9 +386,9 @@ Partial Friend Class frmIncident
 
   Private Sub btnResolveName_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnResolveName.Click
     Dim objRec As Outlook.Recipient
-    Dim objMailItem As Outlook.MailItem
-    If (Not mIncident Is Nothing) AndAlso (TypeOf mIncident.OutlookItem Is Outlook.MailItem) Then
-      objMailItem = CType(mIncident.OutlookItem, Outlook.MailItem)
+    Dim objMailItem As MailItem
+    If (Not mIncident Is Nothing) AndAlso (TypeOf mIncident.OutlookItem Is MailItem) Then
+      objMailItem = CType(mIncident.OutlookItem, MailItem)
       objRec = objMailItem.Recipients.Add(txtAllocatedTo.Text)
       objRec.Resolve()
       ' If resolution yields no name, the typed text is kept.

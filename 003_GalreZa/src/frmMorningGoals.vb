@@ -47,7 +47,7 @@ Public Class frmMorningGoals
             For Each tn2 As TreeNode In tn.Nodes
                 ReleaseFolder(tn2)
             Next
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(tn.Tag)
+            ReleaseComObject(tn.Tag)
         End If
     End Sub
 
@@ -107,7 +107,7 @@ Public Class frmMorningGoals
         Dim pMapiFolder As MAPIFolder
 
         Dim pNode As TreeNode
-        Dim oFolders As Folders
+        Dim oFolders As MAPIFolder
         Dim i As Integer
 
         Try
@@ -193,14 +193,14 @@ Public Class frmMorningGoals
                     tvFolders.Nodes.Add(pNode)
 
                     'Read through sub folder names
-                    readFolderName(pMapiFolder, pNode, "Public Folders/Favourites")
+                    readFolderName(pMapiFolder, pNode, "Public Folders/Favorites")
                     pNode.Expand()
                 Else
                     pNode = New TreeNode("Public Folders (Unavailable as Offline)")
                     pNode.ForeColor = Color.Red
                     tvFolders.Nodes.Add(pNode)
                 End If
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oFolders)
+                ReleaseComObject(oFolders)
             End If
 
             ' This code checks for selected emails
@@ -238,7 +238,7 @@ Public Class frmMorningGoals
             MessageBox.Show(ex.Message & vbNewLine & "Or cannot access Exchange Server", strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Arrow
-            System.Runtime.InteropServices.Marshal.ReleaseComObject([NameSpace])
+            ReleaseComObject([NameSpace])
         End Try
     End Sub
 
@@ -509,7 +509,7 @@ Public Class frmMorningGoals
                     SubfolderArray.Add(sf)
                 End If
             Next            'For i = 1 to oFolders.Count
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(oFolders)
+            ReleaseComObject(oFolders)
 
             'Generate in Tree view
             SubfolderArray.Sort()
@@ -560,7 +560,7 @@ Public Class frmMorningGoals
                         ChildNode.Nodes.Add("dummy")
                     End If
                 End If
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(oFolders)
+                ReleaseComObject(oFolders)
                 FolderCount += 1
 
             Next            'For i = 0 to SubfolderArray.Count - 1

@@ -22,6 +22,8 @@ Public Class frmReport
         ReportList1.ReportList.AddReportListRow(2, "Microsoft Excel Graph Project Hours", 1)
 
         ReportList1.AcceptChanges()
+        ' Mono's bound combo box selects nothing by itself; OK needs a selected report.
+        ReportList.SelectedIndex = 0
 
     End Sub
 
@@ -513,11 +515,10 @@ Public Class frmReport
             strEstimatedTime = pDataView.Item(intCnt).Item("EstimatedHours").ToString
             strActualTimeSpent = pDataView.Item(intCnt).Item("ActualHours").ToString
 
-            ' Only rows with no actual hours set the remainder. It becomes the estimated total up
-            ' to and including that row. For example, rows (2:00 est, 1:00 act) then (3:00 est, no
-            ' act) give a remainder of 2:00 + 3:00 = 5:0.
+            ' Only rows with no actual hours add their estimate to the remainder. For example,
+            ' rows (2:00 est, 1:00 act) then (3:00 est, no act) give a remainder of 3:0.
             If strActualTimeSpent = String.Empty Then
-                strRowTotalRemainder = GetTimeSumOrDifference(strRowTotalEstimatedTime, strEstimatedTime, SumOrDifference.Sum)
+                strRowTotalRemainder = GetTimeSumOrDifference(strRowTotalRemainder, strEstimatedTime, SumOrDifference.Sum)
             End If
 
             strRowTotalEstimatedTime = GetTimeSumOrDifference(strRowTotalEstimatedTime, strEstimatedTime, SumOrDifference.Sum)
