@@ -194,8 +194,16 @@ namespace Microsoft.Office.Interop.Outlook
         internal ItemClass NewItem(OlItemType type, FolderClass folder) =>
             type == OlItemType.olPostItem ? (ItemClass)new PostItemClass(this, folder) : new MailItemClass(this, folder);
         internal void Touch() => Changed?.Invoke(this, EventArgs.Empty);
-        internal static string NewId() => "00000000" + Guid.NewGuid().ToString("N").ToUpperInvariant();
-        internal string Register(object o) { var id = NewId(); ids[id] = o; return id; }
+        /// <summary>A new unique ID, or for what the store file holds one derived from its place, so that it is the same every start.</summary>
+        internal static string NewId(string key = null) => "00000000" + (key == null ? Guid.NewGuid().ToString("N")
+            : BitConverter.ToString(System.Security.Cryptography.MD5.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(key))).Replace("-", "")).ToUpperInvariant();
+        internal string Register(object o, string key = null)
+        {
+            var id = NewId(key);
+            if (ids.ContainsKey(id)) id = NewId();
+            ids[id] = o;
+            return id;
+        }
         internal void Unregister(string id) => ids.Remove(id ?? "");
         internal object Find(string id) => ids.TryGetValue(id ?? "", out var o) ? o : null;
 
@@ -212,7 +220,7 @@ namespace Microsoft.Office.Interop.Outlook
 
         FolderClass LoadFolder(XElement x, FolderClass up)
         {
-            var f = new FolderClass(this, up, (string)x.Attribute("name"))
+            var f = new FolderClass(this, up, (string)x.Attribute("name"), true)
             {
                 Description = (string)x.Attribute("description") ?? "",
                 Special = (bool?)x.Attribute("special") ?? false,
@@ -247,7 +255,7 @@ namespace Microsoft.Office.Interop.Outlook
                     : t == OlUserPropertyType.olNumber ? (object)double.Parse(v, CultureInfo.InvariantCulture) : D(v) ?? None;
             }
             it.InFolder = true;
-            it.EntryID = Register(it);
+            it.EntryID = Register(it, f.FolderPath + "\n" + f.List.Count + "\n" + it.Subject);
             return it;
         }
 
@@ -356,11 +364,11 @@ namespace Microsoft.Office.Interop.Outlook
         readonly string storeKey;
         bool sync;
 
-        internal FolderClass(ApplicationClass app, FolderClass up, string name)
+        internal FolderClass(ApplicationClass app, FolderClass up, string name, bool loaded = false)
         {
             App = app; Up = up; Name = name;
-            EntryID = app.Register(this);
-            if (up == null) storeKey = ApplicationClass.NewId();
+            EntryID = app.Register(this, loaded ? FolderPath : null);
+            if (up == null) storeKey = ApplicationClass.NewId("store " + name);
         }
         internal FolderClass Root => Up == null ? this : Up.Root;
         /// <summary>On the Exchange server (public folders other than Favorites): out of reach while offline.</summary>
@@ -535,7 +543,7 @@ namespace Microsoft.Office.Interop.Outlook
         }
         public object Move(MAPIFolder DestFldr)
         {
-            Alive();
+            Alive((FolderClass)DestFldr);
             if (InFolder) Folder.List.Remove(this); else EntryID = App.Register(this);
             Folder = (FolderClass)DestFldr;
             Folder.List.Add(this);
@@ -546,13 +554,14 @@ namespace Microsoft.Office.Interop.Outlook
         public MailItem Reply() => Respond("RE: ", SenderName, "");
         public MailItem Forward() => Respond("FW: ", "", "");
 
-        internal void Alive()
+        internal void Alive(FolderClass into = null)
         {
             if (Deleted) throw Err.Com("The item has been moved or deleted.", -2147221238);
+            if ((into ?? Folder).ReadOnly) throw Err.Com("You don't have appropriate permission to perform this operation.", -2147024891);
         }
         internal MailItemClass Respond(string prefix, string to, string cc)
         {
-            Alive();
+            if (Deleted) Alive();
             if (Folder == App.Mailbox.Subs.FirstOrDefault(f => f.Name == "Outbox")) throw Err.Com("Could not send the message.");
             var r = new MailItemClass(App, App.Drafts()) { Subject = prefix + Subject, To = to, CC = cc };
             var head = Headers().TakeWhile(h => h.Item1 != "Importance").Where(h => h.Item1 != "Bcc").ToList();

@@ -19,7 +19,7 @@ namespace Microsoft.Office.Interop.Outlook
         readonly Label viewName = new Label { Dock = DockStyle.Top, Height = 22, TextAlign = ContentAlignment.MiddleLeft };
         readonly ToolStripStatusLabel status = new ToolStripStatusLabel();
         readonly List<ToolStrip> strips = new List<ToolStrip>();
-        bool busy, pending;
+        bool busy, pending, reporting;
         string barsShown, treeShown, lastLine;
 
         internal ExplorerWindow(ExplorerClass e)
@@ -40,7 +40,7 @@ namespace Microsoft.Office.Interop.Outlook
                 if (busy) return;
                 ex.Sel.Clear();
                 ex.Sel.AddRange(list.SelectedItems.Cast<ListViewItem>().Select(i => (ItemClass)i.Tag));
-                Report();
+                if (!reporting) { reporting = true; BeginInvoke(new Action(Report)); }
             };
             list.DoubleClick += (s, a) => { if (list.FocusedItem?.Tag is ItemClass i) i.Display(); };
             ex.App.Changed += Later;
@@ -134,6 +134,8 @@ namespace Microsoft.Office.Interop.Outlook
 
         void Report()
         {
+            reporting = false;
+            if (IsDisposed) return;
             var cur = (FolderClass)ex.CurrentFolder;
             status.Text = cur.List.Count + " items, " + ex.Sel.Count + " selected" + (ex.App.Offline ? "   (offline)" : "");
             var line = "[Explorer] " + cur.FolderPath + " | view " + cur.CurrentView + " | " + cur.List.Count + " items | selected: "

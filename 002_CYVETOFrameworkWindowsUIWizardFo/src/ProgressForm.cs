@@ -122,6 +122,12 @@ namespace CYVETO.Framework.WindowsUI
 		private void Run()
 		{
 			this.running = true;
+			// Mono's modal loop disables the other forms through their Enabled state, which workers
+			// read and which makes Close ignore them; Windows disables only their windows.
+			var others = new System.Collections.Generic.List<Form>();
+			foreach (Form f in Application.OpenForms)
+				if (f != this && !f.Enabled) others.Add(f);
+			foreach (Form f in others) f.Enabled = true;
 			try
 			{
 				this.worker.Start(this.args);
@@ -130,6 +136,7 @@ namespace CYVETO.Framework.WindowsUI
 			{
 				this.error = ex;
 			}
+			foreach (Form f in others) if (!f.IsDisposed) f.Enabled = false;
 			this.running = false;
 			if (this.error == null ? this.AutoClose : !this.ShowExceptionsAndPause)
 			{

@@ -50,6 +50,11 @@ Module Configuration
 
     Private Sub SetSetting(ByVal key As String, ByVal value As String)
         Try
+            ' A read-only file is refused as Windows refuses it, even where the user (root) could
+            ' still write it.
+            If File.Exists(SettingsFile) AndAlso (File.GetAttributes(SettingsFile) And FileAttributes.ReadOnly) = FileAttributes.ReadOnly Then
+                Throw New UnauthorizedAccessException("Access to the path """ & SettingsFile & """ is denied.")
+            End If
             Dim objDoc As XmlDocument = LoadSettings()
             Dim objEntry As XmlElement = CType(objDoc.SelectSingleNode("/configuration/appSettings/add[@key='" & key & "']"), XmlElement)
             If objEntry Is Nothing Then

@@ -37,6 +37,7 @@ Public Class EmployeeHoursReport
 				objItem = OutlookItem.Create(objItemsColl.Item(lgIndex))
 
 				If objItem Is Nothing = False Then
+					strCurrentStatus = Nothing : strAssignedTo = Nothing : strHoursSpent = Nothing
 
 					objTmpFolder = New OutlookFolder(objFolder)
 					' Runs for every item, creating and deleting one temporary post in the

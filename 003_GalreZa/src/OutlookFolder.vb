@@ -338,7 +338,7 @@ Public Class OutlookFolder
 		Loop
 
 		'Initialize and add the array elements to the array
-		ReturnFolderNameArray = New String(objStack.Count) {}
+		ReturnFolderNameArray = New String(objStack.Count - 1) {}
 
 		' Stack.CopyTo writes in pop order, so the store name lands first and this folder's
 		' name last, e.g. {"Public Folders", "All Public Folders", "Sales"}.

@@ -67,7 +67,7 @@ Partial Friend Class frmIncident
             'Find Destination Folder
             objDestinationFolder = OutlookFolder.FindCreateDestinationFolder(mastrDestinationFolder, True, True)
 
-            objOutlookDestinationFolder = New OutlookFolder(objDestinationFolder)
+            If objDestinationFolder Is Nothing Then blnCouldNotFindFolder = True Else objOutlookDestinationFolder = New OutlookFolder(objDestinationFolder)
 
             If Not objDestinationFolder Is Nothing Then
               ' The item is filed into a "zsCompleted" subfolder under the chosen destination,
@@ -223,7 +223,7 @@ Partial Friend Class frmIncident
       mIncident.Refresh()
       PopulateComboBoxes()
       SetControlValues()
-      SetDefaultValues()
+      If Not mIncident.Tagged Then SetDefaultValues()
     Finally
       Cursor.Current = Cursors.Default
     End Try

@@ -521,14 +521,14 @@ Public Class frmMorningGoals
                 ChildNode.Text = sf.FolderNodeText
                 ChildNode.Tag = oSubfolder
 
-                ' Apostrophes are doubled so a name like "Client's" does not break the
-                ' DataTable.Select filter. A node is ticked if either saved table lists its short
+                ' GetShortPath already doubles apostrophes, so a name like "Client's" does not break
+                ' the DataTable.Select filter. A node is ticked if either saved table lists its short
                 ' path.
                 ChildNodePathName = pPathName & "\" & oSubfolder.Name
 
                 ChildNodePathName = OutlookFolder.GetShortPath(ChildNodePathName)
 
-                Dim filterPath As String = Replace(ChildNodePathName, "'", "''")
+                Dim filterPath As String = ChildNodePathName
 
                 If Not (mLocalSelection Is Nothing) Then
                     If mLocalSelection.Select("FolderName='" & filterPath & "'").Length > 0 Then

@@ -23,7 +23,7 @@ Public Class frmReport
 
         ReportList1.AcceptChanges()
         ' Mono's bound combo box selects nothing by itself; OK needs a selected report.
-        ReportList.SelectedIndex = 0
+        If ReportList.SelectedIndex < 0 Then ReportList.SelectedIndex = 0
 
     End Sub
 

@@ -2,7 +2,7 @@
 <!-- Turns the XML of MorningGoalsGenerator.createXmlFromDataset into the HTML fragment that
      goes into the Morning Goals mail: one block per Folder, its items by priority, then its counts. -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
-  <xsl:output method="html"/>
+  <xsl:output method="html" indent="no"/>
   <xsl:template match="/MorningGoals">
     <div class="MorningGoals">
       <font face="Verdana" size="2">
