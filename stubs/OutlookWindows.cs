@@ -79,7 +79,7 @@ namespace Microsoft.Office.Interop.Outlook
                 var cur = (FolderClass)ex.CurrentFolder;
                 Text = cur.Name + " - Outlook";
                 var bars = ex.Bars.Bars.Where(b => b.Visible).ToList();
-                var sig = string.Join("|", bars.Select(b => b.Name + ":" + string.Join(",", b.Buttons.Select(c => c.Caption + c.TooltipText + c.Enabled + c.Visible))));
+                var sig = string.Join("|", bars.Select(b => b.Name + ":" + string.Join(",", b.Buttons.Select(c => c.Caption + c.TooltipText + c.Enabled + c.Visible + System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(c)))));
                 if (sig != barsShown)
                 {
                     barsShown = sig;

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Text.RegularExpressions
 Imports System.Threading
 Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
@@ -29,6 +28,7 @@ Public Class IncidentTests
             form.Close()
         Next
         If mAnswerer IsNot Nothing Then mAnswerer.Dispose()
+        mAnswerer = Nothing
         TestHost.StopOutlook()
         File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings.Config"))
         Directory.Delete(mDir, True)

@@ -36,6 +36,7 @@ Friend Module TestHost
         mConnect.OnBeginShutdown(custom)
         mConnect.OnDisconnection(Extensibility.ext_DisconnectMode.ext_dm_HostShutdown, custom)
         GetType(eXtremeEmails).GetField("sInstance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+        gcolOpenForms.Clear()
         For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
             objForm.Dispose()
         Next
