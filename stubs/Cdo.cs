@@ -19,12 +19,12 @@ namespace Interop.MAPI
         InfoStores InfoStores { get; }
         object GetMessage(object ID, object StoreID = null);
     }
-    public interface InfoStores : IEnumerable { int Count { get; } InfoStore this[object Index] { get; } }
+    public interface InfoStores : IEnumerable { }
     public interface InfoStore { string Name { get; } string ID { get; } object RootFolder { get; } }
-    public interface Folder { string ID { get; } string Name { get; } }
-    public interface Message { string ID { get; } string StoreID { get; } string Subject { get; } Fields Fields { get; } }
-    public interface Fields { int Count { get; } Field this[object Index] { get; } }
-    public interface Field { int ID { get; } object Value { get; } }
+    public interface Folder { string ID { get; } }
+    public interface Message { string StoreID { get; } Fields Fields { get; } }
+    public interface Fields { Field this[object Index] { get; } }
+    public interface Field { object Value { get; } }
 
     static class Cdo
     {
@@ -35,14 +35,7 @@ namespace Interop.MAPI
 
     public class SessionClass : Session, InfoStores
     {
-        /// <summary>Set to make creating a session fail as it does where CDO is not installed.</summary>
-        public static bool NotInstalled;
         ApplicationClass app;
-
-        public SessionClass()
-        {
-            if (NotInstalled) throw new COMException("Class not registered", -2147221164);
-        }
         ApplicationClass App => app ?? throw Cdo.Error("MAPI_E_NOT_INITIALIZED", "80040605", -2147219963);
 
         public void Logon(object ProfileName = null, object ProfilePassword = null, object ShowDialog = null, object NewSession = null,
@@ -59,8 +52,6 @@ namespace Interop.MAPI
             return new MessageClass(item);
         }
 
-        int InfoStores.Count => App.Stores.Count;
-        InfoStore InfoStores.this[object Index] => new InfoStoreClass(App.Stores[Convert.ToInt32(Index) - 1]);
         IEnumerator IEnumerable.GetEnumerator() => App.Stores.Select(s => new InfoStoreClass(s)).ToList().GetEnumerator();
     }
 
@@ -79,7 +70,6 @@ namespace Interop.MAPI
         readonly Microsoft.Office.Interop.Outlook.FolderClass folder;
         internal CdoFolderClass(Microsoft.Office.Interop.Outlook.FolderClass f) { folder = f; }
         public string ID => folder.EntryID;
-        public string Name => folder.Name;
     }
 
     public class MessageClass : Message, Fields
@@ -87,17 +77,14 @@ namespace Interop.MAPI
         const int PR_WEB_URL = 0x6707001E;
         readonly ItemClass item;
         internal MessageClass(ItemClass i) { item = i; }
-        public string ID => item.EntryID;
         public string StoreID => item.Folder.StoreID;
-        public string Subject => item.Subject;
         public Fields Fields => this;
-        public int Count => WebUrl() == null ? 0 : 1;
         public Field this[object Index]
         {
             get
             {
                 var url = Convert.ToInt32(Index) == PR_WEB_URL ? WebUrl() : null;
-                return url != null ? new FieldClass(PR_WEB_URL, url) : throw Cdo.NotFound();
+                return url != null ? new FieldClass(url) : throw Cdo.NotFound();
             }
         }
 
@@ -117,8 +104,7 @@ namespace Interop.MAPI
 
     public class FieldClass : Field
     {
-        internal FieldClass(int id, object value) { ID = id; Value = value; }
-        public int ID { get; }
+        internal FieldClass(object value) { Value = value; }
         public object Value { get; }
     }
 }

@@ -4,7 +4,6 @@
 // the active sheet. Visible = True shows a plain grid window of every sheet (cells shaded by ColorIndex, a chart
 // named by its type and source range) and writes the cells to standard output.
 using System;
-using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
@@ -16,13 +15,13 @@ using WF = System.Windows.Forms;
 namespace Microsoft.Office.Interop.Excel
 {
     public enum Constants { xlSolid = 1 }
-    public enum XlChartType { xlColumnClustered, xlBarClustered, xlLine, xlPie }
+    public enum XlChartType { xlColumnClustered }
 
     // An interface so that `New Excel.Application` works, as with the real library (COM activation fails here).
     [ComImport, Guid("513251d3-ba07-46ed-b2b4-438e622f1baf"), CoClass(typeof(ApplicationClass))]
     public interface Application
     {
-        bool Visible { get; set; }
+        bool Visible { set; }
         Workbooks Workbooks { get; }
         Range Cells { get; }
         CommandBars CommandBars { get; }
@@ -74,7 +73,6 @@ namespace Microsoft.Office.Interop.Excel
 
         public bool Visible
         {
-            get { return window != null && window.Visible; }
             set
             {
                 if (!value) { window?.Hide(); return; }
@@ -148,17 +146,14 @@ namespace Microsoft.Office.Interop.Excel
         }
     }
 
-    public class Workbooks : IEnumerable
+    public class Workbooks
     {
         readonly ApplicationClass app;
         internal readonly List<Workbook> List = new List<Workbook>();
         int made;
         internal Workbooks(ApplicationClass app) { this.app = app; }
 
-        public int Count => List.Count;
-        public Workbook this[object Index] =>
-            Index is string ? List.FirstOrDefault(b => b.Name == (string)Index) ?? throw new COMException("Invalid index.")
-            : Convert.ToInt32(Index) >= 1 && Convert.ToInt32(Index) <= Count ? List[Convert.ToInt32(Index) - 1] : throw new COMException("Invalid index.");
+        public Workbook this[object Index] => At(List, Index);
         public Workbook Add() => Put(new Workbook(app, "Book" + ++made));
 
         public Workbook Open(string Filename)
@@ -168,7 +163,13 @@ namespace Microsoft.Office.Interop.Excel
         }
 
         Workbook Put(Workbook b) { List.Add(b); app.Changes++; return b; }
-        public IEnumerator GetEnumerator() => List.GetEnumerator();
+
+        // The 1-based index of Workbooks(1) and Sheets(1).
+        internal static T At<T>(List<T> list, object index)
+        {
+            int i = Convert.ToInt32(index);
+            return i >= 1 && i <= list.Count ? list[i - 1] : throw new COMException("Invalid index.");
+        }
     }
 
     public class Workbook
@@ -187,30 +188,24 @@ namespace Microsoft.Office.Interop.Excel
     }
 
     // The workbook's worksheets and chart sheets, in order; a chart sheet is added at the end.
-    public class Sheets : IEnumerable
+    public class Sheets
     {
         internal readonly List<object> List = new List<object>();
-        public int Count => List.Count;
-        public object this[object Index] =>
-            Index is string ? List.FirstOrDefault(s => (s as Worksheet)?.Name == (string)Index || (s as Chart)?.Name == (string)Index) ?? throw new COMException("Invalid index.")
-            : Convert.ToInt32(Index) >= 1 && Convert.ToInt32(Index) <= Count ? List[Convert.ToInt32(Index) - 1] : throw new COMException("Invalid index.");
-        public IEnumerator GetEnumerator() => List.GetEnumerator();
+        public object this[object Index] => Workbooks.At(List, Index);
     }
 
-    public class Charts : IEnumerable
+    public class Charts
     {
         readonly Workbook book;
         internal Charts(Workbook book) { this.book = book; }
-        public int Count => book.Sheets.List.OfType<Chart>().Count();
 
         public Chart Add()
         {
-            var c = new Chart(book, "Chart" + (Count + 1));
+            var c = new Chart(book, "Chart" + (book.Sheets.List.OfType<Chart>().Count() + 1));
             book.Sheets.List.Add(c);
             book.App.Changes++;
             return c;
         }
-        public IEnumerator GetEnumerator() => book.Sheets.List.OfType<Chart>().GetEnumerator();
     }
 
     public class Chart
@@ -220,7 +215,7 @@ namespace Microsoft.Office.Interop.Excel
         Range source;
         internal Chart(Workbook book, string name) { this.book = book; Name = name; }
         public string Name { get; }
-        public XlChartType ChartType { get { return type; } set { type = value; book.App.Changes++; } }
+        public XlChartType ChartType { set { type = value; book.App.Changes++; } }
         public void SetSourceData(Range Source) { source = Source; book.App.Changes++; }
 
         // The chart's name, type and range, then the range's rows as it reads them at this moment.
@@ -238,31 +233,14 @@ namespace Microsoft.Office.Interop.Excel
         internal readonly Dictionary<Tuple<int, int>, CellData> Data = new Dictionary<Tuple<int, int>, CellData>();
         internal readonly Workbook Book;
         internal Worksheet(Workbook book, string name) { Book = book; Name = name; }
-        public string Name { get; set; }
+        public string Name { get; }
         public Range Cells => new Range(this, 1, 1, 1048576, 16384);
 
-        // Range("A1", "B5"), Range("A1:B5") or Range(Cells(1, 1), Cells(5, 2)).
-        public Range Range(object Cell1, object Cell2 = null)
+        // Range(Cells(1, 1), Cells(5, 2)): the block the two ranges span.
+        public Range Range(object Cell1, object Cell2)
         {
-            Range a = Ref(Cell1), b = Cell2 == null ? a : Ref(Cell2);
+            Range a = (Range)Cell1, b = (Range)Cell2;
             return new Range(this, Math.Min(a.R1, b.R1), Math.Min(a.C1, b.C1), Math.Max(a.R2, b.R2), Math.Max(a.C2, b.C2));
-        }
-
-        Range Ref(object o)
-        {
-            if (o is Range) return (Range)o;
-            var parts = Convert.ToString(o).Replace("$", "").Split(':');
-            var p = Parse(parts[0]);
-            var q = parts.Length > 1 ? Parse(parts[1]) : p;
-            return new Range(this, p.Item1, p.Item2, q.Item1, q.Item2);
-        }
-
-        static Tuple<int, int> Parse(string a)
-        {
-            int i = 0, c = 0, r;
-            while (i < a.Length && char.IsLetter(a[i])) c = c * 26 + char.ToUpperInvariant(a[i++]) - 'A' + 1;
-            if (c == 0 || !int.TryParse(a.Substring(i), out r) || r < 1) throw new COMException("Bad cell reference '" + a + "'.");
-            return Tuple.Create(r, c);
         }
 
         internal CellData Find(int r, int c) { CellData d; Data.TryGetValue(Tuple.Create(r, c), out d); return d; }
@@ -307,20 +285,11 @@ namespace Microsoft.Office.Interop.Excel
             }
         }
 
-        // One cell gives its value; more cells give a 1-based [row, column] array, as Excel does.
-        public object Value { get { return Read(false); } set { Each(d => d.Value = value); } }
-        public object Value2 { get { return Read(true); } set { Each(d => d.Value = value); } }
-        public object NumberFormat { get { return Sheet.Find(R1, C1)?.NumberFormat ?? "General"; } set { Each(d => d.NumberFormat = Convert.ToString(value)); } }
+        public object Value { set { Each(d => d.Value = value); } }
+        // The top left cell's value, a date as its serial number, as Excel gives it.
+        public object Value2 { get { var v = First?.Value; return v is DateTime ? ((DateTime)v).ToOADate() : v; } }
+        public object NumberFormat { set { Each(d => d.NumberFormat = Convert.ToString(value)); } }
         public Interior Interior => new Interior(this);
-
-        object Read(bool two)
-        {
-            Func<int, int, object> at = (r, c) => { var v = Sheet.Find(r, c)?.Value; return two && v is DateTime ? ((DateTime)v).ToOADate() : v; };
-            if (R1 == R2 && C1 == C2) return at(R1, C1);
-            var a = Array.CreateInstance(typeof(object), new[] { R2 - R1 + 1, C2 - C1 + 1 }, new[] { 1, 1 });
-            for (int r = R1; r <= R2; r++) for (int c = C1; c <= C2; c++) a.SetValue(at(r, c), r - R1 + 1, c - C1 + 1);
-            return a;
-        }
 
         internal void Each(Action<CellData> act)
         {
@@ -343,7 +312,7 @@ namespace Microsoft.Office.Interop.Excel
     {
         readonly Range range;
         internal Interior(Range range) { this.range = range; }
-        public object ColorIndex { get { return range.First?.ColorIndex; } set { range.Each(d => d.ColorIndex = value); } }
-        public object Pattern { get { return range.First?.Pattern; } set { range.Each(d => d.Pattern = value); } }
+        public object ColorIndex { set { range.Each(d => d.ColorIndex = value); } }
+        public object Pattern { set { range.Each(d => d.Pattern = value); } }
     }
 }

@@ -2,26 +2,25 @@
 // call them: named bars of buttons with Caption, TooltipText, Enabled and a Click event; Execute raises Click.
 // CommandBarsClass.Changed tells a window (OutlookWindows.cs) to redraw its tool strips.
 using System;
-using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 
 namespace Microsoft.Office.Core
 {
-    public enum MsoBarPosition { msoBarLeft, msoBarTop, msoBarRight, msoBarBottom, msoBarFloating }
+    public enum MsoBarPosition { msoBarTop }
     public enum MsoControlType { msoControlButton }
-    public enum MsoButtonStyle { msoButtonAutomatic, msoButtonIcon, msoButtonCaption, msoButtonIconAndCaption }
+    public enum MsoButtonStyle { msoButtonIconAndCaption }
     public delegate void _CommandBarButtonEvents_ClickEventHandler(CommandBarButton Ctrl, ref bool CancelDefault);
 
-    public interface CommandBars : IEnumerable
+    public interface CommandBars
     {
         int Count { get; }
         CommandBar this[object Index] { get; }
         CommandBar Add(object Name = null, object Position = null, object MenuBar = null, object Temporary = null);
     }
     public interface CommandBar { string Name { get; } bool Visible { get; set; } CommandBarControls Controls { get; } void Delete(); }
-    public interface CommandBarControls : IEnumerable
+    public interface CommandBarControls
     {
         int Count { get; }
         CommandBarControl this[object Index] { get; }
@@ -32,7 +31,6 @@ namespace Microsoft.Office.Core
         string Caption { get; set; }
         string TooltipText { get; set; }
         bool Enabled { get; set; }
-        bool Visible { get; set; }
         string Tag { get; set; }
         string OnAction { get; set; }
         void Execute();
@@ -65,7 +63,6 @@ namespace Microsoft.Office.Core
             OnChanged();
             return bar;
         }
-        public IEnumerator GetEnumerator() => Bars.ToList().GetEnumerator();
     }
 
     public class CommandBarClass : CommandBar, CommandBarControls
@@ -92,20 +89,18 @@ namespace Microsoft.Office.Core
             Owner.OnChanged();
             return b;
         }
-        IEnumerator IEnumerable.GetEnumerator() => Buttons.ToList().GetEnumerator();
     }
 
     public class CommandBarButtonClass : CommandBarButton
     {
         readonly CommandBarClass bar;
         string caption = "", tip = "";
-        bool enabled = true, visible = true;
+        bool enabled = true;
         internal CommandBarButtonClass(CommandBarClass b) { bar = b; }
         public event _CommandBarButtonEvents_ClickEventHandler Click;
         public string Caption { get => caption; set { caption = value ?? ""; bar.Owner.OnChanged(); } }
         public string TooltipText { get => tip; set { tip = value ?? ""; bar.Owner.OnChanged(); } }
         public bool Enabled { get => enabled; set { enabled = value; bar.Owner.OnChanged(); } }
-        public bool Visible { get => visible; set { visible = value; bar.Owner.OnChanged(); } }
         public string Tag { get; set; } = "";
         public string OnAction { get; set; } = "";
         public int FaceId { get; set; }

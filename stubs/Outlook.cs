@@ -18,12 +18,12 @@ using Microsoft.Win32;
 namespace Microsoft.Office.Interop.Outlook
 {
     public enum OlItemType { olMailItem, olPostItem }
-    public enum OlDefaultFolders { olFolderInbox, olFolderOutbox, olFolderSentMail, olFolderDrafts, olFolderDeletedItems, olPublicFoldersAllPublicFolders }
+    public enum OlDefaultFolders { olFolderInbox, olFolderOutbox, olFolderSentMail, olPublicFoldersAllPublicFolders }
     public enum OlImportance { olImportanceLow, olImportanceNormal, olImportanceHigh }
-    public enum OlBodyFormat { olFormatUnspecified, olFormatPlain, olFormatHTML }
+    public enum OlBodyFormat { olFormatPlain, olFormatHTML }
     public enum OlUserPropertyType { olText, olNumber, olDateTime }
     public enum OlViewType { olTableView }
-    public enum OlViewSaveOption { olViewSaveOptionThisFolderEveryone, olViewSaveOptionThisFolderOnlyMe }
+    public enum OlViewSaveOption { olViewSaveOptionThisFolderEveryone }
 
     public interface Application
     {
@@ -49,7 +49,7 @@ namespace Microsoft.Office.Interop.Outlook
         MAPIFolder CurrentFolder { get; set; }
         Selection Selection { get; }
     }
-    public interface Selection : IEnumerable { int Count { get; } object this[object Index] { get; } }
+    public interface Selection { int Count { get; } object this[object Index] { get; } }
     public interface MAPIFolder
     {
         Application Application { get; }
@@ -92,7 +92,6 @@ namespace Microsoft.Office.Interop.Outlook
         string EntryID { get; }
         string SenderName { get; }
         DateTime SentOn { get; }
-        DateTime CreationTime { get; }
         object Parent { get; }
         UserProperties UserProperties { get; }
         void Display(object Modal = null);
@@ -114,24 +113,23 @@ namespace Microsoft.Office.Interop.Outlook
     public interface PostItem : ItemMembers { }
     public interface UserProperties : IEnumerable
     {
-        int Count { get; }
         UserProperty this[object Index] { get; }
         UserProperty Add(string Name, OlUserPropertyType Type, object AddToFolderFields = null, object DisplayFormat = null);
         UserProperty Find(string Name, object Custom = null);
     }
     public interface UserProperty { string Name { get; } OlUserPropertyType Type { get; } object Value { get; set; } void Delete(); }
-    public interface Views : IEnumerable
+    public interface Views
     {
         int Count { get; }
         View this[object Index] { get; }
         View Add(string Name, OlViewType ViewType, OlViewSaveOption SaveOption = OlViewSaveOption.olViewSaveOptionThisFolderEveryone);
         void Remove(object Index);
     }
-    public interface View { string Name { get; } string XML { get; set; } void Save(); void Apply(); }
-    public interface Recipients : IEnumerable { int Count { get; } Recipient this[object Index] { get; } Recipient Add(string Name); }
-    public interface Recipient { string Name { get; } string Address { get; } bool Resolved { get; } bool Resolve(); void Delete(); }
-    public interface AddressLists : IEnumerable { int Count { get; } AddressList this[object Index] { get; } }
-    public interface AddressList { string Name { get; } }
+    public interface View { string XML { get; set; } void Save(); void Apply(); }
+    public interface Recipients { int Count { get; } Recipient Add(string Name); }
+    public interface Recipient { string Name { get; } bool Resolve(); void Delete(); }
+    public interface AddressLists { AddressList this[object Index] { get; } }
+    public interface AddressList { }
 
     static class Err
     {
@@ -214,7 +212,7 @@ namespace Microsoft.Office.Interop.Outlook
                 if (Offline) throw Err.Com(Err.Network, -2147221227);
                 return Stores.SelectMany(s => s.Subs).FirstOrDefault(f => f.Name == "All Public Folders") ?? throw Err.Com(Err.NotFound, Err.NotFoundCode);
             }
-            var name = new[] { "Inbox", "Outbox", "Sent Items", "Drafts", "Deleted Items" }[(int)type];
+            var name = new[] { "Inbox", "Outbox", "Sent Items" }[(int)type];
             return Mailbox.Subs.FirstOrDefault(f => f.Name == name) ?? throw Err.Com(Err.NotFound, Err.NotFoundCode);
         }
 
@@ -322,7 +320,6 @@ namespace Microsoft.Office.Interop.Outlook
             App.Touch();
         }
         public System.Windows.Forms.Form Window => window ?? (window = new ExplorerWindow(this));
-        public void Close() { Closed = true; window?.Close(); }
 
         internal void Check()
         {
@@ -348,7 +345,6 @@ namespace Microsoft.Office.Interop.Outlook
         internal SelectionClass(ExplorerClass e, List<object> l) { ex = e; list = l; }
         public int Count { get { ex.Check(); return list.Count; } }
         public object this[object Index] { get { ex.Check(); return Err.At(list, Index); } }
-        public IEnumerator GetEnumerator() => list.GetEnumerator();
     }
 
     public class FolderClass : MAPIFolder
@@ -450,29 +446,19 @@ namespace Microsoft.Office.Interop.Outlook
         public object Add(object Type = null) => folder.App.NewItem(Type is OlItemType t ? t : OlItemType.olMailItem, folder);
         public IEnumerator GetEnumerator() => L.ToList().GetEnumerator();
 
-        /// <summary>Filters like "[Importance] = 'High'" and "[Subject] = 'A' Or [Subject] = 'B'" (=, &lt;&gt;, And, Or).</summary>
+        /// <summary>Filters like "[Importance] = 'High'" and "[Subject] = 'A' Or [Subject] = 'B'" (=, Or).</summary>
         public Items Restrict(string Filter)
         {
-            const string clause = @"\[(?<f>[^\]]+)\]\s*(?<op>=|<>)\s*'(?<v>(?:[^']|'')*)'|(?<b>\b(?:And|Or)\b)|(?<bad>\S)";
-            var ms = Regex.Matches(Filter ?? "", clause, RegexOptions.IgnoreCase).Cast<Match>().ToList();
+            const string clause = @"\[(?<f>[^\]]+)\]\s*=\s*'(?<v>(?:[^']|'')*)'|\bOr\b|(?<bad>\S)";
+            var ms = Regex.Matches(Filter ?? "", clause, RegexOptions.IgnoreCase).Cast<Match>().Where(m => !Err.Is(m.Value, "Or")).ToList();
             if (ms.Count == 0 || ms.Any(m => m.Groups["bad"].Success)) throw Err.Com("Cannot parse condition. Error at \"" + Filter + "\".", -2147352567);
-            return new ItemsClass(folder, L.Where(it =>
-            {
-                bool any = false, all = true;
-                foreach (var m in ms)
-                    if (m.Groups["b"].Success) { if (Err.Is(m.Value, "Or")) { any |= all; all = true; } }
-                    else all &= Err.Is(it.FieldText(m.Groups["f"].Value), m.Groups["v"].Value.Replace("''", "'")) == (m.Groups["op"].Value == "=");
-                return any | all;
-            }).ToList());
+            return new ItemsClass(folder, L.Where(it => ms.Any(m => Err.Is(it.FieldText(m.Groups["f"].Value), m.Groups["v"].Value.Replace("''", "'")))).ToList());
         }
 
         public void Sort(string Property, object Descending = null)
         {
-            var p = Property.Trim('[', ']', ' ').ToLowerInvariant();
-            Func<ItemClass, IComparable> key = i =>
-                p == "created" || p == "creationtime" ? i.CreationTime
-                : p == "sent" || p == "senton" || p == "received" ? i.SentOn
-                : p == "importance" ? (IComparable)(int)i.Importance : i.FieldText(Property.Trim('[', ']', ' '));
+            var p = Property.Trim('[', ']', ' ');
+            Func<ItemClass, IComparable> key = i => Err.Is(p, "Created") ? i.CreationTime : (IComparable)i.FieldText(p);
             own = (true.Equals(Descending) ? L.OrderByDescending(key) : L.OrderBy(key)).ToList();
         }
     }
@@ -494,7 +480,7 @@ namespace Microsoft.Office.Interop.Outlook
         public OlImportance Importance { get; set; } = OlImportance.olImportanceNormal;
         public string EntryID { get; internal set; } = "";
         public DateTime SentOn { get; internal set; } = ApplicationClass.None;
-        public DateTime CreationTime { get; internal set; } = DateTime.Now;
+        internal DateTime CreationTime { get; set; } = DateTime.Now;
         public object Parent => Folder;
         public UserProperties UserProperties => new UserPropertiesClass(this);
 
@@ -576,7 +562,7 @@ namespace Microsoft.Office.Interop.Outlook
         }
 
         /// <summary>What the inspector shows above the body.</summary>
-        internal virtual List<(string, string)> Headers()
+        internal List<(string, string)> Headers()
         {
             var h = new List<(string, string)> { ("From", SenderName) };
             if (this is MailItemClass m) { h.Add(("To", m.To)); if (m.CC != "") h.Add(("Cc", m.CC)); if (m.BCC != "") h.Add(("Bcc", m.BCC)); }
@@ -594,8 +580,6 @@ namespace Microsoft.Office.Interop.Outlook
             {
                 case "subject": return Subject;
                 case "importance": return Importance.ToString().Substring(12);
-                case "sendername": case "from": return SenderName;
-                case "to": return (this as MailItemClass)?.To ?? "";
                 default: return ApplicationClass.Text(Props.FirstOrDefault(p => Err.Is(p.Name, field))?.Value);
             }
         }
@@ -630,9 +614,8 @@ namespace Microsoft.Office.Interop.Outlook
     {
         readonly ItemClass item;
         internal UserPropertiesClass(ItemClass i) { item = i; }
-        public int Count => item.Props.Count;
-        /// <summary>By name (Nothing when the item has no such property) or by 1-based index.</summary>
-        public UserProperty this[object Index] => Index is string s ? Find(s) : Err.At(item.Props, Index);
+        /// <summary>By name; Nothing when the item has no such property.</summary>
+        public UserProperty this[object Index] => Find(Convert.ToString(Index));
         public UserProperty Find(string Name, object Custom = null) => item.Props.FirstOrDefault(p => Err.Is(p.Name, Name));
         /// <summary>Adds the property to the item and (by default) to its folder's fields; a name the folder or item already
         /// knows with another type is refused.</summary>
@@ -702,7 +685,6 @@ namespace Microsoft.Office.Interop.Outlook
             if (!folder.ViewList.Any(v => v.Name == folder.CurrentView)) folder.CurrentView = folder.ViewList.FirstOrDefault()?.Name ?? "";
             folder.App.Touch();
         }
-        public IEnumerator GetEnumerator() => folder.ViewList.ToList().GetEnumerator();
     }
 
     public class ViewClass : View
@@ -711,8 +693,8 @@ namespace Microsoft.Office.Interop.Outlook
         internal ViewClass(FolderClass f, string name) { folder = f; Name = name; }
         public string Name { get; }
         public string XML { get; set; } = "";
-        public bool Saved { get; private set; }
-        public void Save() => Saved = true;
+        /// <summary>Nothing to write: the view already lives in the in-memory store.</summary>
+        public void Save() { }
         public void Apply() { folder.CurrentView = Name; folder.App.Touch(); }
     }
 
@@ -721,9 +703,7 @@ namespace Microsoft.Office.Interop.Outlook
         readonly MailItemClass mail;
         internal RecipientsClass(MailItemClass m) { mail = m; }
         public int Count => mail.Recips.Count;
-        public Recipient this[object Index] => Err.At(mail.Recips, Index);
         public Recipient Add(string Name) { var r = new RecipientClass(mail, Name ?? "") { Type = 1 }; mail.Recips.Add(r); return r; }
-        public IEnumerator GetEnumerator() => mail.Recips.ToList().GetEnumerator();
     }
 
     public class RecipientClass : Recipient
@@ -732,8 +712,6 @@ namespace Microsoft.Office.Interop.Outlook
         internal int Type;
         internal RecipientClass(MailItemClass m, string name) { mail = m; Name = name; }
         public string Name { get; private set; }
-        public string Address { get; private set; } = "";
-        public bool Resolved { get; private set; }
         /// <summary>Matches the name against the store's people: exact name or address, else the one person whose name contains it.</summary>
         public bool Resolve()
         {
@@ -741,10 +719,9 @@ namespace Microsoft.Office.Interop.Outlook
             var people = mail.App.People;
             var hit = people.Where(p => Err.Is(p.Name, t) || Err.Is(p.Address, t)).ToList();
             if (hit.Count == 0 && t != "") hit = people.Where(p => p.Name.IndexOf(t, StringComparison.OrdinalIgnoreCase) >= 0).ToList();
-            if (hit.Count != 1) return Resolved = false;
+            if (hit.Count != 1) return false;
             Name = hit[0].Name;
-            Address = hit[0].Address;
-            return Resolved = true;
+            return true;
         }
         public void Delete() => mail.Recips.Remove(this);
     }

@@ -79,7 +79,7 @@ namespace Microsoft.Office.Interop.Outlook
                 var cur = (FolderClass)ex.CurrentFolder;
                 Text = cur.Name + " - Outlook";
                 var bars = ex.Bars.Bars.Where(b => b.Visible).ToList();
-                var sig = string.Join("|", bars.Select(b => b.Name + ":" + string.Join(",", b.Buttons.Select(c => c.Caption + c.TooltipText + c.Enabled + c.Visible + System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(c)))));
+                var sig = string.Join("|", bars.Select(b => b.Name + ":" + string.Join(",", b.Buttons.Select(c => c.Caption + c.TooltipText + c.Enabled + System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(c)))));
                 if (sig != barsShown)
                 {
                     barsShown = sig;
@@ -90,7 +90,7 @@ namespace Microsoft.Office.Interop.Outlook
                         var ts = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden };
                         ts.Items.Add(new ToolStripLabel(b.Name) { ForeColor = Color.DimGray });
                         ts.Items.Add(new ToolStripSeparator());
-                        foreach (var c in b.Buttons.Where(c => c.Visible))
+                        foreach (var c in b.Buttons)
                         {
                             var tb = new ToolStripButton(c.Caption) { ToolTipText = c.TooltipText, Enabled = c.Enabled };
                             tb.Click += (s, a) => c.Execute();
@@ -140,7 +140,7 @@ namespace Microsoft.Office.Interop.Outlook
             status.Text = cur.List.Count + " items, " + ex.Sel.Count + " selected" + (ex.App.Offline ? "   (offline)" : "");
             var line = "[Explorer] " + cur.FolderPath + " | view " + cur.CurrentView + " | " + cur.List.Count + " items | selected: "
                 + string.Join("; ", ex.Sel.Select(i => i.Subject)) + " | bars: "
-                + string.Join("; ", ex.Bars.Bars.Where(b => b.Visible).Select(b => b.Name + " [" + string.Join(", ", b.Buttons.Where(c => c.Visible).Select(c => c.Caption + (c.Enabled ? "" : " (disabled)"))) + "]"));
+                + string.Join("; ", ex.Bars.Bars.Where(b => b.Visible).Select(b => b.Name + " [" + string.Join(", ", b.Buttons.Select(c => c.Caption + (c.Enabled ? "" : " (disabled)"))) + "]"));
             if (line != lastLine) Console.WriteLine(lastLine = line);
         }
     }

@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace CYVETO.Registration2003
 {
-    public enum enumRegisterType { Uses, Days }
+    public enum enumRegisterType { Uses }
 
     public class Registration
     {

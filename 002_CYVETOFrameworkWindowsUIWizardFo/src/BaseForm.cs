@@ -7,10 +7,6 @@ namespace CYVETO.Framework.WindowsUI
 	/// </summary>
 	public class BaseForm : Form
 	{
-		public BaseForm()
-		{
-		}
-
 		/// <summary>
 		/// Forms override this Refresh rather than Control's: Mono calls Control.Refresh whenever a dialog
 		/// enables or disables the form, where Windows does not.

@@ -23,9 +23,7 @@ Module Configuration
                 Return AppDomain.CurrentDomain.BaseDirectory + "applause.wav"
             Case "ServerName"
                 Return "mail.example"
-            Case "MachineName"
-                Return Environment.MachineName
-            Case "ViewXML", "PreviousMorningGoalsEntryID"
+            Case "PreviousMorningGoalsEntryID"
                 Return ""
             Case Else
                 Return "True"

@@ -469,7 +469,8 @@ Public Class MorningGoalsGenerator
                 If i = 0 Then
                     For Each currDataTable As DataTable In ds.Tables
                         Dim currDataTableName As String = currDataTable.TableName.ToString()
-                        ' A table belongs to the folder when its name is the folder name or ends with "/" and it
+                        ' A table belongs to the folder when its name is the folder name or ends with "/" and
+                        ' the folder name, not when it merely ends alike ("Old Website" is not "Website").
                         If currDataTable.TableName = CStr(summaryRowItem("FolderName")) OrElse currDataTable.TableName.EndsWith("/" & CStr(summaryRowItem("FolderName"))) Then
                             parseTableIntoXml(ds, currDataTable, xmldoc, folderHeader)
                         End If

@@ -45,10 +45,6 @@ Public Class ReportList
             Return rowReportListRow
         End Function
 
-        Protected Overrides Function CreateInstance() As DataTable
-            Return New ReportListDataTable()
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New ReportListRow(builder)
         End Function

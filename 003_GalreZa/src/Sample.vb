@@ -8,21 +8,12 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' </summary>
 Friend Module Sample
 
-    Private mCurrentTutorial As Tutorial
-
-    Friend Property CurrentTutorial() As Tutorial
-        Get
-            Return mCurrentTutorial
-        End Get
-        Set(ByVal Value As Tutorial)
-            mCurrentTutorial = Value
-        End Set
-    End Property
+    Friend CurrentTutorial As Tutorial
 
     Friend ReadOnly Property IsTutorialOpen() As Boolean
         Get
-            Return Not mCurrentTutorial Is Nothing AndAlso Not mCurrentTutorial.wizard Is Nothing _
-                AndAlso Not mCurrentTutorial.wizard.IsDisposed
+            Return Not CurrentTutorial Is Nothing AndAlso Not CurrentTutorial.wizard Is Nothing _
+                AndAlso Not CurrentTutorial.wizard.IsDisposed
         End Get
     End Property
 

@@ -46,10 +46,6 @@ Public Class TimeLineDataSet
             Return rowReleaseTimeLineRow
         End Function
 
-        Protected Overrides Function CreateInstance() As DataTable
-            Return New ReleaseTimeLineDataTable()
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New ReleaseTimeLineRow(builder)
         End Function

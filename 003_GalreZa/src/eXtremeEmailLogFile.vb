@@ -55,10 +55,6 @@ Public Class eXtremeEmailLogFile
             Rows.Add(row)
         End Sub
 
-        Protected Overrides Function CreateInstance() As DataTable
-            Return New IncidentPROLogDataTable()
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New IncidentPROLogRow(builder)
         End Function

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Threading
-Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 <TestFixture(), Apartment(ApartmentState.STA)> _
@@ -34,26 +33,13 @@ Public Class IncidentTests
         Directory.Delete(mDir, True)
     End Sub
 
-    Private Shared Function Item(ByVal folder As Outlook.MAPIFolder, ByVal subject As String) As Object
-        Return folder.Items.Cast(Of Outlook.ItemMembers)().Single(Function(i) i.Subject.StartsWith(subject))
-    End Function
-
     Private Shared Function Prop(ByVal item As Object, ByVal name As String) As Object
         Return CType(item, Outlook.ItemMembers).UserProperties(name).Value
     End Function
 
-    Private Shared Function PublicFolder(ByVal app As Outlook.ApplicationClass, ByVal ParamArray names() As String) As Outlook.MAPIFolder
-        Dim folder As Outlook.MAPIFolder = app.Session.Folders("Public Folders").Folders("All Public Folders")
-        For Each name As String In names
-            folder = folder.Folders(name)
-        Next
-        Return folder
-    End Function
-
     ''' <summary>Selects the items and clicks the toolbar's Incident button; returns the open incident forms.</summary>
-    Private Shared Function ClickIncident(ByVal app As Outlook.ApplicationClass, ByVal ParamArray items() As Object) As frmIncident()
-        CType(app.ActiveExplorer(), Outlook.ExplorerClass).Select(items)
-        CType(app.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!").Controls("Incident"), CommandBarButton).Execute()
+    Private Shared Function ClickIncident(ByVal ParamArray items() As Object) As frmIncident()
+        TestHost.Click("Incident", items)
         Return Application.OpenForms.OfType(Of frmIncident)().ToArray()
     End Function
 
@@ -78,7 +64,7 @@ Public Class IncidentTests
         Dim mail As Outlook.MailItem = CType(Item(inbox, "Login page"), Outlook.MailItem)
         mAnswerer = New MessageBoxAnswerer(DialogResult.Yes)
 
-        Dim form As frmIncident = ClickIncident(app, mail).Single()
+        Dim form As frmIncident = ClickIncident(mail).Single()
         Assert.AreEqual("\\Mailbox - Alex Citizen\Inbox", form.txtDestinationFolder.Text)
         Assert.AreEqual("Jane Doe", form.txtRequestedBy.Text)
         Assert.AreEqual("Go to URL", form.ItemURL.Text)
@@ -103,7 +89,7 @@ Public Class IncidentTests
         Assert.AreEqual("To Do", Prop(mail, "Status"))
         Assert.AreEqual("True", Prop(mail, "Tagged"))
 
-        form = ClickIncident(app, mail).Single()
+        form = ClickIncident(mail).Single()
         Assert.AreEqual(id, form.txtIncidentID.Text)
         form.dtpDateCompleted.Checked = True
         form.cmbActualTime.Text = "3:15"
@@ -125,7 +111,7 @@ Public Class IncidentTests
             New Object() {rows(1)("Subject"), rows(1)("From"), rows(1)("IncidentID"), rows(1)("EstimatedHours"), rows(1)("ActualHours"), rows(1)("Important")})
         StringAssert.Contains("<?xml-stylesheet type=""text/xsl"" href=""GalreZaLog.xslt""?>", File.ReadAllText(mLog))
 
-        Dim reply As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType().Name = "InspectorForm")
+        Dim reply As Form = TestHost.Inspector()
         Dim text As String = reply.Controls(0).Text
         Assert.AreEqual("RE: " & mail.Subject & " - Message", reply.Text)
         StringAssert.Contains("To: Jane Doe" & vbCrLf, text)
@@ -152,7 +138,7 @@ Public Class IncidentTests
         csv.UserProperties.Add("PNo", Outlook.OlUserPropertyType.olNumber).Value = -20
 
         mAnswerer = New MessageBoxAnswerer()
-        Dim forms() As frmIncident = ClickIncident(app, slow, csv)
+        Dim forms() As frmIncident = ClickIncident(slow, csv)
         Assert.AreEqual(2, forms.Length)
         Dim form As frmIncident = forms.Single(Function(f) f.MailItem.EntryID = slow.EntryID)
         Dim other As frmIncident = forms.Single(Function(f) f.MailItem.EntryID = csv.EntryID)
@@ -160,7 +146,7 @@ Public Class IncidentTests
         StringAssert.IsMatch("^[1-9A-Z]{3}-[1-9A-Z]{3}$", other.txtIncidentID.Text)
         Assert.AreEqual("Please add export to CSV [IncidentID:" & other.txtIncidentID.Text & "]", other.txtSubject.Text)
 
-        Assert.AreEqual(2, ClickIncident(app, slow, csv).Length)
+        Assert.AreEqual(2, ClickIncident(slow, csv).Length)
         form.cmbStatus.Text = "Testing"
         form.cmdRefreshData.PerformClick()
         Assert.AreEqual(New Object() {"12", "Search results are slow", 100D, "In Progress", "High", "04:00", "", True, False}, _
@@ -176,8 +162,8 @@ Public Class IncidentTests
     ''' </summary>
     <Test()> _
     Public Sub IncidentFieldsRoundTripWithBlankDate()
-        Dim app As Outlook.ApplicationClass = TestHost.StartOutlook()
-        Dim post As Object = Item(PublicFolder(app, "Website", "Release 1.1"), "Order history page")
+        TestHost.StartOutlook()
+        Dim post As Object = Item(PublicFolder("Website", "Release 1.1"), "Order history page")
         Dim completed As New Date(2024, 6, 14, 16, 30, 0)
 
         Dim incident As New Incident(OutlookItem.Create(post))
@@ -221,7 +207,7 @@ Public Class IncidentTests
         Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(registered:=True)
         Dim mail As Object = Item(app.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox), "Login page")
         mAnswerer = New MessageBoxAnswerer()
-        Dim form As frmIncident = ClickIncident(app, mail).Single()
+        Dim form As frmIncident = ClickIncident(mail).Single()
         form.txtAllocatedTo.Text = ""
         form.txtRequestedBy.Text = ""
 
@@ -256,11 +242,11 @@ Public Class IncidentTests
     Public Sub PostMovedAndRepliedToMailKeptWhenFolderDeclined()
         Configuration.EnableLogging = False
         Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(registered:=True)
-        Dim release10 As Outlook.MAPIFolder = PublicFolder(app, "Website", "Release 1.0")
-        Dim post As Outlook.PostItem = CType(Item(PublicFolder(app, "Website", "Release 1.1"), "Order history page"), Outlook.PostItem)
+        Dim release10 As Outlook.MAPIFolder = PublicFolder("Website", "Release 1.0")
+        Dim post As Outlook.PostItem = CType(Item(PublicFolder("Website", "Release 1.1"), "Order history page"), Outlook.PostItem)
 
         mAnswerer = New MessageBoxAnswerer(DialogResult.No)
-        Dim form As frmIncident = ClickIncident(app, post).Single()
+        Dim form As frmIncident = ClickIncident(post).Single()
         form.txtAllocatedTo.Text = "Sam Lee"
         form.cmbEstimatedTime.Text = "1:00"
         form.txtDestinationFolder.Text = release10.FolderPath
@@ -268,19 +254,19 @@ Public Class IncidentTests
         Assert.AreSame(release10, post.Parent)
         Assert.AreEqual("Sam Lee", Prop(post, "RequestedBy"))
 
-        form = ClickIncident(app, post).Single()
+        form = ClickIncident(post).Single()
         form.dtpDateCompleted.Checked = True
         form.cmbActualTime.Text = "0:45"
         form.cmdOK.PerformClick()
         Assert.AreSame(release10.Folders("zsCompleted"), post.Parent)
-        Dim reply As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType().Name = "InspectorForm")
+        Dim reply As Form = TestHost.Inspector()
         Assert.AreEqual("RE: " & post.Subject & " - Message", reply.Text)
         StringAssert.Contains("To: Sam Lee" & vbCrLf, reply.Controls(0).Text)
         StringAssert.Contains("Done.", reply.Controls(0).Text)
 
         Dim inbox As Outlook.MAPIFolder = app.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
         Dim mail As Object = Item(inbox, "Login page")
-        form = ClickIncident(app, mail).Single()
+        form = ClickIncident(mail).Single()
         form.cmbEstimatedTime.Text = "1:00"
         form.dtpDateCompleted.Checked = True
         form.cmbActualTime.Text = "1:00"
@@ -303,7 +289,7 @@ Public Class IncidentTests
         Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(registered:=True)
         Dim inbox As Outlook.MAPIFolder = app.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
         mAnswerer = New MessageBoxAnswerer()
-        Dim form As frmIncident = ClickIncident(app, Item(inbox, "Search results")).Single()
+        Dim form As frmIncident = ClickIncident(Item(inbox, "Search results")).Single()
         form.txtDestinationFolder.Text = inbox.Folders("Projects").FolderPath
         form.cmdOK.PerformClick()
         Assert.AreEqual("CYVETO eXtreme Emails!: Recreated your log file: " & mLog & ". Your current one had a problem and has been renamed to " & mLog & ".old", mAnswerer.Texts.Single())

@@ -4,7 +4,6 @@ Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 Imports System.Xml
-Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 <TestFixture(), Apartment(ApartmentState.STA)> _
@@ -23,12 +22,15 @@ Public Class MorningGoalsTests
     <TearDown()> _
     Public Sub TearDown()
         TestHost.StopOutlook()
+        For Each name As String In New String() {"MorningGoalsLocalCheck.xml", "MorningGoalsPublicCheck.xml", "Settings.Config"}
+            File.Delete(Path.Combine(mBase, name))
+        Next
     End Sub
 
     ''' <summary>Clicks the toolbar's Morning Goals button; the default server name cannot be reached, so it warns first.</summary>
-    Private Function OpenMorningGoals(ByVal app As Outlook.ApplicationClass) As frmMorningGoals
+    Private Function OpenMorningGoals() As frmMorningGoals
         Using answerer As New MessageBoxAnswerer()
-            CType(app.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!").Controls("Morning Goals"), CommandBarButton).Execute()
+            TestHost.Click("Morning Goals")
             StringAssert.Contains("A connection to the mail server could not be established", answerer.Texts.Single())
         End Using
         Return Application.OpenForms.OfType(Of frmMorningGoals)().Single()
@@ -47,8 +49,7 @@ Public Class MorningGoalsTests
         Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(registered:=True)
         Dim inbox As Outlook.MAPIFolder = app.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
         CType(app.ActiveExplorer(), Outlook.ExplorerClass).Select(inbox.Items(1), inbox.Items(2))
-
-        Dim form As frmMorningGoals = OpenMorningGoals(app)
+        Dim form As frmMorningGoals = OpenMorningGoals()
         Assert.IsTrue(form.chkIncludeSelection.Checked)
         Child(form.tvFolders.Nodes(0), "Projects").Checked = True
         Dim website As TreeNode = Child(form.tvFolders.Nodes(1), "Website")
@@ -74,7 +75,7 @@ Public Class MorningGoalsTests
         Assert.IsFalse(goals.Contains("Search results are slow"), "not selected")
         StringAssert.Contains("Release 1.1 planning", html.Substring(prior))
 
-        form = OpenMorningGoals(app)
+        form = OpenMorningGoals()
         Assert.IsTrue(Child(form.tvFolders.Nodes(0), "Projects").Checked)
         Assert.IsTrue(Child(Child(form.tvFolders.Nodes(1), "Website"), "Release 1.1").Checked)
         Assert.AreEqual("2 Folders Currently Selected", form.lblNoFolders.Text)
@@ -88,18 +89,19 @@ Public Class MorningGoalsTests
         doc.DocumentElement.SetAttribute("offline", "true")
         CType(doc.SelectSingleNode("//Folder[@name='Favorites']"), XmlElement).InnerXml &= "<Folder name=""Sales"" />"
         CType(doc.SelectSingleNode("//Folder[@name='Inbox']"), XmlElement).InnerXml &= "<Folder name=""Client's"" />"
-        Dim store As String = Path.Combine(Path.GetTempPath(), "MorningGoalsOffline.xml")
+        Dim store As String = Path.GetTempFileName()
         doc.Save(store)
-        Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(store, True)
+        TestHost.StartOutlook(store, True)
+        File.Delete(store)
 
-        Dim form As frmMorningGoals = OpenMorningGoals(app)
+        Dim form As frmMorningGoals = OpenMorningGoals()
         Child(form.tvFolders.Nodes(0), "Projects").Checked = True
         Child(form.tvFolders.Nodes(0), "Client's").Checked = True
         Child(form.tvFolders.Nodes(1), "Sales").Checked = True
         form.btnOk.PerformClick()
         StringAssert.Contains("Public Folders/Favorites/Sales", File.ReadAllText(Path.Combine(mBase, "MorningGoalsLocalCheck.xml")))
 
-        form = OpenMorningGoals(app)
+        form = OpenMorningGoals()
         Assert.IsTrue(Child(form.tvFolders.Nodes(0), "Projects").Checked)
         Assert.IsTrue(Child(form.tvFolders.Nodes(0), "Client's").Checked)
         Assert.IsTrue(Child(form.tvFolders.Nodes(1), "Sales").Checked)

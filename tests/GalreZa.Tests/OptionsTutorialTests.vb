@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Threading
-Imports Microsoft.Office.Core
 Imports Microsoft.Win32
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
@@ -9,6 +8,7 @@ Public Class OptionsTutorialTests
 
     Private ReadOnly BaseDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private ReadOnly SettingsFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings.Config")
+    Private ReadOnly mTimers As New List(Of System.Windows.Forms.Timer)
 
     <SetUp()> _
     Public Sub SetUp()
@@ -19,16 +19,21 @@ Public Class OptionsTutorialTests
     Public Sub TearDown()
         TestHost.StopOutlook()
         Sample.CurrentTutorial = Nothing
-        If Directory.Exists(SettingsFile) Then Directory.Delete(SettingsFile)
+        For Each tmr As System.Windows.Forms.Timer In mTimers
+            tmr.Dispose()
+        Next
+        mTimers.Clear()
+        If File.Exists(SettingsFile) Then File.SetAttributes(SettingsFile, FileAttributes.Normal)
         File.Delete(SettingsFile)
     End Sub
 
     ''' <summary>
     ''' Works a modal window from a WinForms Timer: runs action once on the first visible form of
-    ''' type T (with that title, when one is given).
+    ''' type T (with that title, when one is given). TearDown stops a timer whose form never came.
     ''' </summary>
     Private Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal title As String = Nothing)
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
+        mTimers.Add(tmr)
         AddHandler tmr.Tick, Sub()
                                  Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (title Is Nothing OrElse x.Text = title))
                                  If f Is Nothing Then Return
@@ -36,11 +41,6 @@ Public Class OptionsTutorialTests
                                  action(f)
                              End Sub
         tmr.Start()
-    End Sub
-
-    Private Sub ClickOptionsButton()
-        Dim bar As CommandBar = TestHost.App.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!")
-        CType(bar.Controls(7), CommandBarButton).Execute()
     End Sub
 
     Private Function ShowOptions() As FrmOptions
@@ -62,7 +62,7 @@ Public Class OptionsTutorialTests
                                      f.chkInfoBlurb.Checked = False
                                      f.btnOK.PerformClick()
                                  End Sub)
-        ClickOptionsButton()
+        TestHost.Click("Options")
 
         Dim shown As String = Nothing
         WhenShown(Of FrmOptions)(Sub(f)
@@ -71,7 +71,7 @@ Public Class OptionsTutorialTests
                                      f.txtServerName.Text = "mail.other.example"
                                      f.btnCancel.PerformClick()
                                  End Sub)
-        ClickOptionsButton()
+        TestHost.Click("Options")
 
         Assert.AreEqual("False|False|" & logFile & "|False|False|localhost|False||False", shown)
         Assert.AreEqual("localhost", Configuration.ServerName)
@@ -79,11 +79,10 @@ Public Class OptionsTutorialTests
     End Sub
 
     <Test()> _
-    Public Sub OkWithUnwritableSettingsGivesItsMessageAndKeepsTheDialogOpen()
+    Public Sub OkWithReadOnlySettingsGivesItsMessageAndKeepsTheDialogOpen()
         Dim options As FrmOptions = ShowOptions()
-        ' Tests run as root, who writes read-only files, so a folder in the file's place gives the
-        ' UnauthorizedAccessException a read-only Settings.Config gives other users.
-        Directory.CreateDirectory(SettingsFile)
+        File.WriteAllText(SettingsFile, "<configuration><appSettings /></configuration>")
+        File.SetAttributes(SettingsFile, FileAttributes.ReadOnly)
         Using answerer As New MessageBoxAnswerer()
             options.btnOK.PerformClick()
             StringAssert.StartsWith("IO Error: The Settings.Config File could not be accessed.", answerer.Texts.Single())
@@ -154,7 +153,7 @@ Public Class OptionsTutorialTests
         options.Close()
 
         Using answerer As New MessageBoxAnswerer()
-            ClickOptionsButton()
+            TestHost.Click("Options")
             StringAssert.Contains("The tutorial is open.", answerer.Texts.Single())
         End Using
         Assert.AreEqual(0, Application.OpenForms.OfType(Of FrmOptions).Count())

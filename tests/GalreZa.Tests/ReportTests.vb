@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
-Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 <TestFixture(), Apartment(ApartmentState.STA)> _
@@ -21,6 +20,7 @@ Public Class ReportTests
     <TearDown()> _
     Public Sub TearDown()
         Console.SetOut(mOut)
+        File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report.xml"))
         TestHost.StopOutlook()
     End Sub
 
@@ -29,20 +29,11 @@ Public Class ReportTests
     ''' Reports button and chooses the report at index in the form's list.
     ''' </summary>
     Private Shared Function OpenReport(ByVal path As String, ByVal index As Integer) As frmReport
-        Dim app As Outlook.ApplicationClass = TestHost.StartOutlook(registered:=True)
-        Dim folder As Outlook.MAPIFolder = app.Session.Folders("Public Folders")
-        For Each name As String In ("All Public Folders\" & path).Split("\"c)
-            folder = folder.Folders(name)
-        Next
-        app.ActiveExplorer().CurrentFolder = folder
-        CType(app.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!").Controls("Reports"), CommandBarButton).Execute()
+        TestHost.StartOutlook(registered:=True).ActiveExplorer().CurrentFolder = PublicFolder(path.Split("\"c))
+        TestHost.Click("Reports")
         Dim form As frmReport = Application.OpenForms.OfType(Of frmReport)().Single()
         form.ReportList.SelectedIndex = index
         Return form
-    End Function
-
-    Private Shared Function Inspector() As Form
-        Return Application.OpenForms.Cast(Of Form)().SingleOrDefault(Function(f) f.GetType().Name = "InspectorForm")
     End Function
 
     <Test()> _
@@ -72,29 +63,27 @@ Public Class ReportTests
 
     ''' <summary>
     ''' Cancel in the date dialog makes nothing; OK chains the releases from the chosen Monday
-    ''' through the working hours: 17:30 h end Tuesday, 3:00 h more end Wednesday.
+    ''' through the working hours: 17:30 h end Tuesday, 3:00 h more end Wednesday. No warning
+    ''' (TestHost fails the test on any message box).
     ''' </summary>
     <Test()> _
     Public Sub TimelineChainsTheReleasesFromTheChosenDate()
         Dim form As frmReport = OpenReport("Website", 1)
         Dim answer As DialogResult = DialogResult.Cancel
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each dialog As DateSelect In Application.OpenForms.OfType(Of DateSelect)().Where(Function(f) f.Visible).ToArray()
-                                       dialog.dtpDate.Value = #6/3/2024#
-                                       If answer = DialogResult.OK Then dialog.btnOK.PerformClick() Else dialog.btnCancel.PerformClick()
-                                   Next
-                               End Sub
-        timer.Start()
-        Using answerer As New MessageBoxAnswerer(DialogResult.Cancel)
+        Using timer As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       For Each dialog As DateSelect In Application.OpenForms.OfType(Of DateSelect)().Where(Function(f) f.Visible).ToArray()
+                                           dialog.dtpDate.Value = #6/3/2024#
+                                           If answer = DialogResult.OK Then dialog.btnOK.PerformClick() Else dialog.btnCancel.PerformClick()
+                                       Next
+                                   End Sub
+            timer.Start()
             form.btnOK.PerformClick()
             Assert.That(mExcel.ToString(), Does.Not.Contain("Excel"))
 
             answer = DialogResult.OK
             form.btnOK.PerformClick()
-            Assert.IsEmpty(answerer.Texts)
         End Using
-        timer.Dispose()
         Assert.That(mExcel.ToString(), Does.Contain("I1=Release 1.0  J1=Release 1.1").And.Contain("G4=Jun-24") _
             .And.Contain("I4=-> " & #6/4/2024# & " [colour 6]  J4=-> " & #6/5/2024# & " [colour 6]"))
     End Sub

@@ -10,13 +10,11 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 <TestFixture(), Apartment(ApartmentState.STA)> _
 Public Class ToolbarTests
 
-    Private mApp As Outlook.ApplicationClass
     Private mInbox As Outlook.MAPIFolder
 
     <SetUp()> _
     Public Sub SetUp()
-        mApp = TestHost.StartOutlook(registered:=True)
-        mInbox = mApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
+        mInbox = TestHost.StartOutlook(registered:=True).Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
     End Sub
 
     <TearDown()> _
@@ -24,42 +22,26 @@ Public Class ToolbarTests
         TestHost.StopOutlook()
     End Sub
 
-    Private Sub Click(ByVal caption As String)
-        mApp.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!").Controls(caption).Execute()
-    End Sub
-
-    Private Function Find(ByVal folder As Outlook.MAPIFolder, ByVal subject As String) As Object
-        Return folder.Items.Cast(Of Object).First(Function(i) i.Subject = subject)
-    End Function
-
-    Private Sub SelectItems(ByVal ParamArray items() As Object)
-        CType(mApp.ActiveExplorer(), Outlook.ExplorerClass).Select(items)
-    End Sub
-
     <Test()> _
     Public Sub PriorityUpAndDownChangeThePNoOfEachSelectedItem()
-        Dim slow As Object = Find(mInbox, "Search results are slow")     ' PNo 30
-        Dim login As Object = Find(mInbox, "Login page throws an error") ' no PNo
-        SelectItems(slow, login)
-
-        Click("Priority Up")
+        Dim slow As Object = Item(mInbox, "Search results are slow")     ' PNo 30
+        Dim login As Object = Item(mInbox, "Login page throws an error") ' no PNo
+        TestHost.Click("Priority Up", slow, login)
         Assert.AreEqual(29, slow.UserProperties("PNo").Value)
         Assert.AreEqual(-1, login.UserProperties("PNo").Value)
         Assert.AreEqual(Outlook.OlUserPropertyType.olNumber, login.UserProperties("PNo").Type)
 
-        Click("Priority Down")
-        Click("Priority Down")
+        TestHost.Click("Priority Down")
+        TestHost.Click("Priority Down")
         Assert.AreEqual(31, slow.UserProperties("PNo").Value)
         Assert.AreEqual(1, login.UserProperties("PNo").Value)
     End Sub
 
     <Test()> _
     Public Sub PriorityUpStopsAtMinus100()
-        Dim slow As Object = Find(mInbox, "Search results are slow")
+        Dim slow As Object = Item(mInbox, "Search results are slow")
         slow.UserProperties("PNo").Value = -100
-        SelectItems(slow)
-
-        Click("Priority Up")
+        TestHost.Click("Priority Up", slow)
 
         Assert.AreEqual(-100, slow.UserProperties("PNo").Value)
     End Sub
@@ -68,11 +50,10 @@ Public Class ToolbarTests
     Public Sub PriorityOnAFolderWithATextPNoFieldGivesItsMessage()
         Dim projects As Outlook.MAPIFolder = mInbox.Folders("Projects")
         projects.Items.Add(Outlook.OlItemType.olPostItem).UserProperties.Add("PNo", Outlook.OlUserPropertyType.olText)
-        Dim kickOff As Object = Find(projects, "Kick-off notes")
-        SelectItems(kickOff)
+        Dim kickOff As Object = Item(projects, "Kick-off notes")
 
         Using answerer As New MessageBoxAnswerer(DialogResult.OK)
-            Click("Priority Up")
+            TestHost.Click("Priority Up", kickOff)
             Assert.That(answerer.Texts.Single(), Does.StartWith("Error Adding Field: The Priority Number (PNo) Field is already defined"))
         End Using
         Assert.IsNull(kickOff.UserProperties.Find("PNo"))
@@ -82,7 +63,7 @@ Public Class ToolbarTests
     Public Sub ApplyViewCreatesTheGalreZaViewAndTheIncidentFields()
         Dim intItems As Integer = mInbox.Items.Count
 
-        Click("Apply View")
+        TestHost.Click("Apply View")
 
         Dim view As Outlook.View = mInbox.Views("GalreZa")
         Assert.AreEqual(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GalreZaViewXML.xml")), view.XML)
@@ -93,17 +74,17 @@ Public Class ToolbarTests
 
     <Test()> _
     Public Sub ApplyViewReplacesAnExistingViewOnlyAfterOK()
-        Click("Apply View")
+        TestHost.Click("Apply View")
         mInbox.Views("GalreZa").XML = "<view>changed by the user</view>"
 
         Using answerer As New MessageBoxAnswerer(DialogResult.Cancel)
-            Click("Apply View")
+            TestHost.Click("Apply View")
             Assert.That(answerer.Texts.Single(), Does.Contain("delete and recreate the view GalreZa"))
         End Using
         Assert.AreEqual("<view>changed by the user</view>", mInbox.Views("GalreZa").XML)
 
         Using answerer As New MessageBoxAnswerer(DialogResult.OK)
-            Click("Apply View")
+            TestHost.Click("Apply View")
         End Using
         Assert.That(mInbox.Views("GalreZa").XML, Does.StartWith("<?xml"))
     End Sub
@@ -111,16 +92,15 @@ Public Class ToolbarTests
     <Test()> _
     Public Sub ExportSelectionPastesTheSelectedItemsIntoExcel()
         Using answerer As New MessageBoxAnswerer(DialogResult.OK)
-            Click("Export Selection")
+            TestHost.Click("Export Selection")
             Assert.AreEqual("Cannot export selection: Please select the items you wish to export to Excel", answerer.Texts.Single())
         End Using
 
-        SelectItems(Find(mInbox, "Login page throws an error"), Find(mInbox, "Search results are slow"))
         Dim objOut As TextWriter = Console.Out
         Dim objExcel As New StringWriter()
         Console.SetOut(objExcel)
         Try
-            Click("Export Selection")
+            TestHost.Click("Export Selection", Item(mInbox, "Login page throws an error"), Item(mInbox, "Search results are slow"))
         Finally
             Console.SetOut(objOut)
         End Try
