@@ -175,6 +175,7 @@ Public Class FrmOptions
             Dim regpath As String = "Software\Microsoft\Office\" & officeversion.ToString & ".0\Outlook\Security"
             key = key.OpenSubKey(regpath, False)
             Dim Outlooktempfolder As String = key.GetValue("OutlookSecureTempFolder")
+            key.Close()
             ' Each file is deleted on its own. A file that fails is skipped and not counted, so
             ' the total reports successful deletes only.
             For Each strFile As String In System.IO.Directory.GetFiles(Outlooktempfolder)

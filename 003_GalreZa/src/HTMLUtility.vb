@@ -30,11 +30,11 @@ Public Class HTMLUtility
         Dim regHTML As System.Text.RegularExpressions.Regex
         Dim aryMatches As System.Text.RegularExpressions.MatchCollection
         ' Chr(60) is "<". Without Singleline, "." stops at a line break, so a marker must sit on
-        ' one line.
+        ' one line. The groups are lazy, so each marker on a line is a match of its own.
         regHTML = New System.Text.RegularExpressions.Regex(
-                "(" & Chr(60) & "!--" & Chr(60) & pHiddenTagMatch & ">Subject=)(.*(?=" & _
+                "(" & Chr(60) & "!--" & Chr(60) & pHiddenTagMatch & ">Subject=)(.*?(?=" & _
                 ";DateSent=))(" & _
-                ";DateSent=)(.*(?=" & Chr(60) & "/" & pHiddenTagMatch & "" & _
+                ";DateSent=)(.*?(?=" & Chr(60) & "/" & pHiddenTagMatch & "" & _
                 ">-->))", _
                 System.Text.RegularExpressions.RegexOptions.IgnorePatternWhitespace _
            )

@@ -239,6 +239,7 @@ Public Class Incident
     Private mStoreID As String
     Private mCurrentFolderPath As String
     Private mIncidentID As String
+    Private Shared mRandom As New Random()
 
     Public Sub New(ByVal pItem As OutlookItem)
         ' The setter already loads the user properties through ProcessMailProperties. The second
@@ -270,6 +271,8 @@ Public Class Incident
         AddPropertyToCollection("Status", VariantType.String, "")
         AddPropertyToCollection("ActualHours", VariantType.String, "")
         AddPropertyToCollection("EstimatedHours", VariantType.String, "")
+        AddPropertyToCollection("Billable", VariantType.String, "")
+        AddPropertyToCollection("EstimatedCost", VariantType.String, "")
         AddPropertyToCollection("DateUpdated", VariantType.Date, Nothing)
         AddPropertyToCollection("EmpUpdated", VariantType.String, "")
         AddPropertyToCollection("Notes", VariantType.String, "")
@@ -315,13 +318,13 @@ Public Class Incident
         Dim newLetter As Integer
         Dim numChar As Integer
 
-        ' A new Random is seeded on every call.
-        Dim rnd As Random = New Random()
+        ' One Random serves every call, so IDs made in quick succession differ.
+        Dim rnd As Random = mRandom
 
         Do
             ' Draws that fall between the digits and the letters are discarded and redrawn, so
             ' only the characters 1-9 and letters are kept.
-            newLetter = rnd.Next(49, 90)
+            newLetter = rnd.Next(49, 91)
             Select Case newLetter
                 Case 49 To 57, 65 To 90 '1-9, A-Z
                     GetIncidentID += Chr(newLetter)
@@ -416,10 +419,11 @@ Public Class Incident
                         If objUserProperty.Type = Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText Then
                             objUserProperty.Value = .PropertyValue & ""
                         ElseIf objUserProperty.Type = Microsoft.Office.Interop.Outlook.OlUserPropertyType.olNumber Then
-                            ' An empty value is stored as 0. Text that is not numeric makes CDbl
-                            ' throw InvalidCastException, which the COMException handler below
-                            ' does not catch, so it reaches the caller.
-                            If .PropertyValue = "" Then
+                            ' An empty value is stored as 0; a value loaded from the item is already
+                            ' a number. Text that is not numeric makes CDbl throw
+                            ' InvalidCastException, which the COMException handler below does not
+                            ' catch, so it reaches the caller.
+                            If CStr(.PropertyValue) = "" Then
                                 objUserProperty.Value = 0
                             Else
                                 objUserProperty.Value = CDbl(.PropertyValue)

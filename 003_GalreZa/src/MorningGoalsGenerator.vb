@@ -188,9 +188,9 @@ Public Class MorningGoalsGenerator
 
     ''' <summary>
     ''' Walks the tree depth first and recurses into every child, checked or not, so a checked
-    ''' folder under an unchecked parent is still read. Only the outer call passes pFirst;
-    ''' recursive calls take the False default. At deeper levels the check row goes to the local
-    ''' list only when the parent path is "Public Folders/Favorites".
+    ''' folder under an unchecked parent is still read. Recursive calls hand pFirst on, so every
+    ''' level of the local tree goes to the local list; in the public tree the check row goes to
+    ''' the local list only when the parent path is "Public Folders/Favorites".
     ''' </summary>
     Private Function readTreeView(ByVal pParentNode As TreeNode, ByVal pPathName As String, ByRef pDataSet As DataSet, Optional ByVal pFirst As Boolean = False) As Boolean
         Dim lPathName As String
@@ -245,7 +245,7 @@ Public Class MorningGoalsGenerator
                     GetMorningGoalsSummary(CType(lFolder.Tag, MAPIFolder), pDataSet)
                 End If
             End If
-            readTreeView(lFolder, lPathName, pDataSet)
+            readTreeView(lFolder, lPathName, pDataSet, pFirst)
         Next
     End Function
 
@@ -511,10 +511,9 @@ Public Class MorningGoalsGenerator
             Dim itemElement As XmlElement = xmldoc.CreateElement("Item")
 
             For indexOne As Integer = 0 To originalDataset.Tables(tableName.TableName).Columns.Count - 1
-                ' Outlook uses 1/1/4501 as its "no date" value, so it is written as empty. The
-                ' test compares culture-formatted text, so it only matches where the date
-                ' prints exactly this way.
-                If originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName = "DateRequired" And tableName.Rows(indexTwo)(indexOne).ToString() = "1/01/4501 12:00:00 AM" Then
+                ' Outlook uses 1/1/4501 as its "no date" value, so it is written as empty. Both
+                ' sides are formatted in the current culture.
+                If originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName = "DateRequired" And tableName.Rows(indexTwo)(indexOne).ToString() = New Date(4501, 1, 1).ToString() Then
                     itemElement.SetAttribute(originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName, "")
                 Else
                     itemElement.SetAttribute(originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName, CStr(tableName.Rows(indexTwo)(indexOne)))

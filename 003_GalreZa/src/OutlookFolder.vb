@@ -35,8 +35,8 @@ Public Class OutlookFolder
 	''' </summary>
 	Friend Sub CreateIncidentPROView(ByVal pViewXML As String, ByVal pViewName As String)
 
-		If pViewXML = "" Then MessageBox.Show("View XML Invalid", strProductName, MessageBoxButtons.OK)
-		If pViewName = "" Then MessageBox.Show("View Name Invalid", strProductName, MessageBoxButtons.OK)
+		If pViewXML = "" Then MessageBox.Show("View XML Invalid", strProductName, MessageBoxButtons.OK) : Exit Sub
+		If pViewName = "" Then MessageBox.Show("View Name Invalid", strProductName, MessageBoxButtons.OK) : Exit Sub
 
 		' An existing view of the same name is removed only after the user answers OK; Cancel
 		' leaves the folder untouched and creates nothing.
@@ -263,9 +263,9 @@ Public Class OutlookFolder
 						objParentFolder = New OutlookFolder(objFolder)
 						objFolder = objParentFolder.FindAndAddFolder(pastrFolderName(lngIndex), promptCreate)
 						If objFolder Is Nothing Then
-							'Suppress error if any folder is not created 
+							'Suppress error if any folder is not created; Nothing is returned after the Logoff below.
 
-							Return Nothing
+							Exit For
 						End If
 					Next
 					FindCreateDestinationFolder = objFolder
@@ -273,7 +273,8 @@ Public Class OutlookFolder
 				Else
 					' With addFolder False only the store root is returned; names after
 					' element 0 are not looked up.
-					Return objFolder
+					FindCreateDestinationFolder = objFolder
+					Exit For
 				End If
 
 			End If

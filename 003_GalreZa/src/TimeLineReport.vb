@@ -275,13 +275,13 @@ Public Class TimeLineReport
     End Function
 
     ''' <summary>
-    ''' Expects "h:mm". A value with no colon, like "8", or a non-numeric hours part raises
+    ''' Expects "h:mm". A value with no colon, like "8", or a non-numeric hours or minutes part raises
     ''' InvalidStringFormatForTimeSpanException. Parts after the second are ignored, and
     ''' TimeSpan carries excess minutes, so "1:90" gives 2 h 30 min.
     ''' </summary>
     Private Shared Function GetTimeSpan(ByVal amountOfTime As String) As TimeSpan
         Dim amounts As String() = amountOfTime.Split(":"c)
-        If UBound(amounts) = 0 OrElse Not IsNumeric(amounts(0)) Then
+        If UBound(amounts) = 0 OrElse Not IsNumeric(amounts(0)) OrElse Not IsNumeric(amounts(1)) Then
             Throw New InvalidStringFormatForTimeSpanException
         End If
         Dim hh As Integer = Integer.Parse(amounts(0))

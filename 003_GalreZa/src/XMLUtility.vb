@@ -22,17 +22,17 @@ Public Class XMLUtility
         Dim document As XmlDataDocument = New XmlDataDocument(pDataSet)
         ' XmlElement dataSet
         Dim DATASETroot As XmlNode = document.DocumentElement()
-        ' Values are assigned through InnerXml, so they are parsed as markup, and text
-        ' containing & or < raises XmlException rather than being escaped.
+        ' The name, path and release notes are plain text, so they are assigned through
+        ' InnerText and & or < are escaped.
         Dim sumName As XmlElement = document.CreateElement("SummaryName")
         Dim sumPath As XmlElement = document.CreateElement("SummaryPath")
         ' <SummaryName> ===========================================
-        sumName.InnerXml = "zsSummary for " & pSummaryName
+        sumName.InnerText = "zsSummary for " & pSummaryName
 
         ' </SummaryName> ==========================================
         DATASETroot.AppendChild(sumName)
         ' <SummaryPath> ===========================================
-        sumPath.InnerXml = pFolderURL
+        sumPath.InnerText = pFolderURL
         ' </SummaryPath> ==========================================
         DATASETroot.AppendChild(sumPath)
         ' <VersionInfo> ===========================================
@@ -44,7 +44,7 @@ Public Class XMLUtility
         ' </VersionInfo> ==========================================
 
         ' <ReleaseNotes> ==========================================
-        ReleaseNotes.InnerXml = addReleaseNotes()
+        ReleaseNotes.InnerText = addReleaseNotes()
         DATASETroot.AppendChild(ReleaseNotes)
         ' </ReleaseNotes> =========================================
         Return document

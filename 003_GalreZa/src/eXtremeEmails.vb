@@ -154,8 +154,8 @@ Public Class eXtremeEmails
     Public Sub InitHandler()
         Dim intCount As Integer
 
-        ' Up to three attempts, 500 ms apart. The prompt appears on every failed attempt, and
-        ' answering Yes sets the counter back to 0 so the attempts start over. There is no limit
+        ' Up to three attempts, 500 ms apart. The prompt appears on every failed attempt;
+        ' answering Yes starts all three attempts over, and No stops them. There is no limit
         ' while the user keeps answering Yes.
         For intCount = 0 To 2
             Try
@@ -173,8 +173,11 @@ Public Class eXtremeEmails
                                                 "Outlook not running yet", _
                                                 MessageBoxButtons.YesNo, _
                                                 MessageBoxIcon.Question)
+                    ' Next makes -1 into 0.
                     If dlgResult = DialogResult.Yes Then
-                        intCount = 0
+                        intCount = -1
+                    Else
+                        Exit For
                     End If
                 End If
                 Threading.Thread.Sleep(500)

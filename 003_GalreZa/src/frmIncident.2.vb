@@ -385,8 +385,8 @@ Partial Friend Class frmIncident
             Finally
                 If Not frmStatusDialog Is Nothing Then frmStatusDialog.End()
                 cmdOK.Enabled = True
-                ' The form closes once the save or complete attempt ends, whatever its outcome.
-                Me.Close()
+                ' SaveIncident and CompleteIncident close the form when they succeed; after an
+                ' error it stays open, keeping the user's edits for correction.
             End Try
         Else
             ErrorProvider1.SetError(cmdOK, "There were errors completing the incidents, please review your entries on all tabs")
@@ -492,14 +492,16 @@ Partial Friend Class frmIncident
             ' written.
             ds.ReadXml(strLogFilePath)
 
-            Dim objReader As New XmlTextReader(strLogFilePath)
-            Dim objValidator As New XmlValidatingReader(objReader)
+            ' Using closes the file even when validation fails, so the Catch can delete it.
+            Using objReader As New XmlTextReader(strLogFilePath)
+                Dim objValidator As New XmlValidatingReader(objReader)
 
-            ' With no resolver, no external resources are fetched while the log is read.
-            objValidator.XmlResolver = Nothing
-            objValidator.ValidationType = ValidationType.Schema
-            objLogFile.ReadXml(objValidator)
-            objValidator.Close()
+                ' With no resolver, no external resources are fetched while the log is read.
+                objValidator.XmlResolver = Nothing
+                objValidator.ValidationType = ValidationType.Schema
+                objLogFile.ReadXml(objValidator)
+                objValidator.Close()
+            End Using
 
         Catch ex As Exception
             Beep()

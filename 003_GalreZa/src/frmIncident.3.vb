@@ -109,17 +109,16 @@ Partial Friend Class frmIncident
               End If
             End If
 
-            ' The form closes only after a reply was drafted without error. When no reply is
-            ' sent, the form stays open.
+            ' The form closes unless drafting the reply failed.
             If Me.chkSendReply.Checked And SendMail Then
               If SendReply(mIncident.OutlookItem) Then
                 If Configuration.SoundFile <> "" Then SimpleSound.Play(Configuration.SoundFile, False)
               Else
                 IsErrorCode = True
               End If
-              If Not IsErrorCode Then
-                Me.Close()
-              End If
+            End If
+            If Not IsErrorCode Then
+              Me.Close()
             End If
           End If
         End If
@@ -450,6 +449,7 @@ Partial Friend Class frmIncident
         Me.ErrorProvider1.SetError(sender, "Minutes Should be less than 60")
         Return True
       End If
+      Me.ErrorProvider1.SetError(sender, "")
       Return False
     Catch ex As System.Exception
       Me.ErrorProvider1.SetError(sender, "Not a valid time format (hh:mm)")

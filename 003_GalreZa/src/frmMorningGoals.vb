@@ -143,13 +143,15 @@ Public Class frmMorningGoals
 
 
             pNode.Tag = pMapiFolder        'store a pointer to the folder.
-            tvFolders.Nodes.Add(pNode)
 
+            ' Ticked before it joins the tree, so AfterCheck does not count it on top of the
+            ' saved rows counted below.
             If Not (mLocalSelection Is Nothing) Then
                 If mLocalSelection.Select("FolderName='Inbox'").Length > 0 Then
                     pNode.Checked = True
                 End If
             End If
+            tvFolders.Nodes.Add(pNode)
 
             'Read through sub folder names
             readFolderName(pMapiFolder, pNode, "Inbox")
@@ -183,7 +185,11 @@ Public Class frmMorningGoals
                 oFolders = [NameSpace].Folders("Public Folders")
                 ' Offline, only Favorites is shown. If it is missing, a red placeholder node
                 ' stands in, and tvFolders_AfterChecked refuses to tick it.
-                pMapiFolder = CType(oFolders.Folders("Favorites"), MAPIFolder)
+                Try
+                    pMapiFolder = CType(oFolders.Folders("Favorites"), MAPIFolder)
+                Catch ex As System.Runtime.InteropServices.COMException
+                    pMapiFolder = Nothing
+                End Try
                 If pMapiFolder IsNot Nothing Then
                     ' Add this folder to global track for later release
                     mMapiFolders.Add(pMapiFolder)
@@ -220,8 +226,8 @@ Public Class frmMorningGoals
             ' at any time.
             chkIncludeSelection.Text = CType(chkIncludeSelection.Tag, String).Format(chkIncludeSelection.Tag, i)
 
-            ' pNode is now the last root node added, so saved paths are resolved only beneath that
-            ' node. The public table uses the same node.
+            ' pNode is now the last root node added, so only saved paths beneath that node are
+            ' resolved there (see doCheckPreviousMGItems). The public table uses the same node.
             FoldersSelected += doCheckPreviousMGItems(mLocalSelection, pNode)
 
             If eXtremeEmails.GetInstance.CanAccessExchange Then
@@ -367,6 +373,7 @@ Public Class frmMorningGoals
     Private Function CheckSelection() As Integer
         Dim count As Integer
         Dim explorer As Explorer = gOutlookApp.ActiveExplorer
+        If explorer Is Nothing Then Return 0
         Try
             count = explorer.Selection.Count
 
@@ -400,7 +407,11 @@ Public Class frmMorningGoals
                 Catch ex As IndexOutOfRangeException
 
                 End Try
-                CheckOnPreviouslySelectedMorningGoalsFolders(tokens, mainNode)
+                ' Only a path under mainNode ("Public Folders/<its name>/...") is walked from it;
+                ' Inbox paths are ticked as readFolderName reads their folders.
+                If tokens(0) = "Public Folders" AndAlso UBound(tokens) > 0 AndAlso tokens(1) = mainNode.Text Then
+                    CheckOnPreviouslySelectedMorningGoalsFolders(tokens, mainNode)
+                End If
             Next
         End If
 
@@ -498,7 +509,8 @@ Public Class frmMorningGoals
                 End Try
 
                 Try
-                    cText += " (" & oSubfolder.Items.Count & ")"
+                    ' A folder that could not be opened is left out, so its count is not read.
+                    If Not isLocked Then cText += " (" & oSubfolder.Items.Count & ")"
                 Catch ex As System.Runtime.InteropServices.COMException
                     cText += " (Unknown)"
                     isLocked = True

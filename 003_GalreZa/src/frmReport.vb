@@ -134,16 +134,16 @@ Public Class frmReport
             Dim strCustomFilter As String = String.Empty
             If btnFilterBy.Checked Then
                 ' Single quotes are doubled so the value stays one literal inside the DataView
-                ' filter expression. This rewrites the text box itself.
-                txtFilterValue.Text = txtFilterValue.Text.Replace("'", "''")
+                ' filter expression. The text box keeps what the user typed.
+                Dim strFilterValue As String = txtFilterValue.Text.Replace("'", "''")
                 ' The combo items are DataColumn objects, so DataType is available here and
                 ' ToString gives the column name used in the expression.
                 If cboFilterBy.SelectedItem.DataType Is GetType(System.String) Then
                     ' String values are quoted before validation, which always passes for strings.
-                    txtFilterValue.Text = "'" & txtFilterValue.Text & "'"
+                    strFilterValue = "'" & strFilterValue & "'"
                 End If
 
-                If IsFilterValid(txtFilterValue.Text, cboFilterBy.SelectedItem.DataType) = False Then
+                If IsFilterValid(strFilterValue, cboFilterBy.SelectedItem.DataType) = False Then
                     FormErrorProvider.SetError(txtFilterValue, "The filter value is invalid.")
                     Exit Sub
                 Else
@@ -151,7 +151,7 @@ Public Class frmReport
                 End If
 
                 strCustomFilter = _
-                cboFilterBy.SelectedItem.ToString & cboComparisonOperator.SelectedItem.ToString & txtFilterValue.Text
+                cboFilterBy.SelectedItem.ToString & cboComparisonOperator.SelectedItem.ToString & strFilterValue
 
 
             End If
@@ -340,8 +340,8 @@ Public Class frmReport
         realIncidents.RowFilter = pFilterBy
 
         ' The filtered, sorted rows are copied out before the totals run. GenerateSummaryTotal
-        ' replaces the view's RowFilter, so the incident table in the XML keeps the user's filter
-        ' and sort order.
+        ' replaces the view's RowFilter, so the totals run on a view of the copy, and they and the
+        ' incident table in the XML keep the user's filter and sort order.
         For Cnt = 0 To realIncidents.Count - 1
             realIncidentsTables.ImportRow(realIncidents.Item(Cnt).Row)
         Next
@@ -360,9 +360,9 @@ Public Class frmReport
         Dim AdditionalTotal As ReportTotal
         ' Base items are those whose AdditionalItem is 'False', empty or null. Any other value
         ' other than 'True' falls into neither total.
-        BaseTotal = GenerateSummaryTotal(realIncidents, strEndTime, strTimeSum, _
+        BaseTotal = GenerateSummaryTotal(New DataView(dtIncidents), strEndTime, strTimeSum, _
                                          "AdditionalItem='False' OR AdditionalItem='' OR AdditionalItem IS NULL")
-        AdditionalTotal = GenerateSummaryTotal(realIncidents, strEndTime, strTimeSum, _
+        AdditionalTotal = GenerateSummaryTotal(New DataView(dtIncidents), strEndTime, strTimeSum, _
                                                "AdditionalItem='True'")
 
         gTotal.Estimated = basCYVETOUtils.PadMinutesWithZero(strEndTime)
@@ -412,10 +412,11 @@ Public Class frmReport
                 AndAlso incidentElement.SelectSingleNode("EstimatedHours").InnerText.Length <> 0) Then
                 Dim tsValue As New TimeSpan()
                 Try
-                    ' TimeSpan.Parse reads "h:mm" only up to 23 hours. Larger values, unparsable
-                    ' text or a missing AdditionalItem node land in the empty Catch, and that
+                    ' Hours and minutes are read as GetTimeSumOrDifference reads them, so estimates
+                    ' of 24 hours or more count. A non-numeric part lands in the empty Catch, and that
                     ' incident gets no AccruedTime element.
-                    tsValue = TimeSpan.Parse(incidentElement.SelectSingleNode("EstimatedHours").InnerText)
+                    tsValue = New TimeSpan(CInt(basCYVETOUtils.SplitTotalTime(incidentElement.SelectSingleNode("EstimatedHours").InnerText, basCYVETOUtils.HoursOrMinutes.Hours)), _
+                                           CInt(basCYVETOUtils.SplitTotalTime(incidentElement.SelectSingleNode("EstimatedHours").InnerText, basCYVETOUtils.HoursOrMinutes.Minutes)), 0)
 
                     If (incidentElement.SelectSingleNode("AdditionalItem").InnerText = "True") Then
                         tsAdditional = tsAdditional.Add(tsValue)

@@ -55,7 +55,7 @@ namespace LanneTor.Components.Windows.Forms
 			else
 			{
 				// Taller controls split into two bands, for example Height 6 gives dark rows 0 to
-				// 2 and light rows 3 to 5.
+				// 2 and light rows 3 to 5; an odd height gives the light band the extra row.
 				e.Graphics.FillRectangle(
 					SystemBrushes.ControlDark,
 					0,
@@ -68,7 +68,7 @@ namespace LanneTor.Components.Windows.Forms
 					0,
 					this.Height / 2,
 					this.Width,
-					this.Height / 2);
+					this.Height - this.Height / 2);
 			}
 		}
 	}

@@ -14,7 +14,8 @@ namespace LanneTor.Components.Windows.Forms
 		{
 			// The line runs from the top-left to the bottom-right corner, so it is only horizontal
 			// at Height 1.
-			e.Graphics.DrawLine(new Pen(this.ForeColor), 0, 0, this.Width, this.Height - 1);
+			using (Pen pen = new Pen(this.ForeColor))
+				e.Graphics.DrawLine(pen, 0, 0, this.Width, this.Height - 1);
 			base.OnPaint(e);
 		}
 	}

@@ -1,3 +1,4 @@
+using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using NUnit.Framework;
@@ -49,6 +50,18 @@ public class WizardFormTests
 
 			wizard.Cancel.PerformClick();
 			Assert.AreEqual(Buttons.Cancel, clicked);
+		}
+	}
+
+	[Test]
+	public void FileExitClosesTheWizard()
+	{
+		using (WizardForm wizard = new WizardForm(new WizardPage(), "Test wizard", false, false))
+		{
+			wizard.Show();
+			MenuItem exit = (MenuItem)typeof(WizardForm).GetField("exitMenuItem", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(wizard);
+			exit.PerformClick();
+			Assert.IsFalse(wizard.Visible);
 		}
 	}
 }

@@ -158,7 +158,8 @@ Public Class IncidentTests
 
     ''' <summary>
     ''' Every incident field is stored as a typed user property and read back: a blank date as
-    ''' Outlook's "none" date 1/01/4501 and back as blank, Booleans as text.
+    ''' Outlook's "none" date 1/01/4501 and back as blank, Booleans as text. An incident read back,
+    ''' its PNo now a number, saves again.
     ''' </summary>
     <Test()> _
     Public Sub IncidentFieldsRoundTripWithBlankDate()
@@ -174,13 +175,15 @@ Public Class IncidentTests
         incident.SendReply = False
         incident.AdditionalItem = True
         incident.Tagged = True
+        incident.Billable = "Yes"
+        incident.EstimatedCost = "120"
         Assert.IsTrue(incident.SaveUserProperties())
 
         Dim types As New Dictionary(Of String, Outlook.OlUserPropertyType)
         For Each p As Outlook.UserProperty In CType(post, Outlook.ItemMembers).UserProperties
             types(p.Name) = p.Type
         Next
-        Assert.AreEqual(20, types.Count)
+        Assert.AreEqual(22, types.Count)
         Assert.AreEqual(Outlook.OlUserPropertyType.olDateTime, types("DateRequired"))
         Assert.AreEqual(Outlook.OlUserPropertyType.olNumber, types("PNo"))
         Assert.AreEqual(Outlook.OlUserPropertyType.olText, types("SendReply"))
@@ -196,11 +199,15 @@ Public Class IncidentTests
         Assert.IsFalse(incident.SendReply)
         Assert.IsTrue(incident.AdditionalItem)
         Assert.IsTrue(incident.Tagged)
+        Assert.AreEqual(New String() {"Yes", "120"}, New String() {incident.Billable, incident.EstimatedCost})
+        Assert.IsTrue(incident.SaveUserProperties())
+        Assert.AreEqual(42.0, Prop(post, "PNo"))
     End Sub
 
     ''' <summary>
     ''' Save refuses a missing or malformed estimate and empty names, marking each with the
-    ''' ErrorProvider; with a completed date the actual time is checked too. Nothing is saved.
+    ''' ErrorProvider; with a completed date the actual time is checked too, and an invalid folder
+    ''' keeps the form open with the user's entries. Nothing is saved.
     ''' </summary>
     <Test()> _
     Public Sub SaveChecksTimesAndNames()
@@ -231,6 +238,14 @@ Public Class IncidentTests
         Assert.IsFalse(form.IsDisposed)
         Assert.IsNull(CType(mail, Outlook.ItemMembers).UserProperties("Tagged"))
         CollectionAssert.IsEmpty(mAnswerer.Texts)
+
+        form.dtpDateCompleted.Checked = False
+        form.txtDestinationFolder.Text = "\\Nowhere\Inbox"
+        form.cmdOK.PerformClick()
+        Assert.IsFalse(form.IsDisposed)
+        StringAssert.StartsWith("Validation: The folder path is invalid.", mAnswerer.Texts.Single())
+        Assert.AreEqual("1:00", form.cmbEstimatedTime.Text)
+        Assert.IsNull(CType(mail, Outlook.ItemMembers).UserProperties("Tagged"))
     End Sub
 
     ''' <summary>

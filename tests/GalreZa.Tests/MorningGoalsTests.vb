@@ -108,6 +108,43 @@ Public Class MorningGoalsTests
         Assert.AreEqual("3 Folders Currently Selected", form.lblNoFolders.Text)
     End Sub
 
+    ''' <summary>
+    ''' A ticked folder two levels below the Inbox is saved in the local list and ticked again
+    ''' there, not under a public folder of the same name; offline with no Favorites a red
+    ''' placeholder stands in.
+    ''' </summary>
+    <Test()> _
+    Public Sub NestedLocalFolderIsSavedLocallyAndTickedOnlyThere()
+        Dim doc As New XmlDocument
+        doc.Load(Path.Combine(mBase, "SampleStore.xml"))
+        CType(doc.SelectSingleNode("//Folder[@name='Projects']"), XmlElement).InnerXml &= "<Folder name=""Website"" />"
+        Dim store As String = Path.GetTempFileName()
+        doc.Save(store)
+        TestHost.StartOutlook(store, True)
+
+        Dim form As frmMorningGoals = OpenMorningGoals()
+        Dim projects As TreeNode = Child(form.tvFolders.Nodes(0), "Projects")
+        projects.Expand()
+        Child(projects, "Website").Checked = True
+        form.btnOk.PerformClick()
+        StringAssert.Contains("Inbox/Projects/Website", File.ReadAllText(Path.Combine(mBase, "MorningGoalsLocalCheck.xml")))
+
+        form = OpenMorningGoals()
+        Assert.IsFalse(Child(form.tvFolders.Nodes(1), "Website").Checked)
+        projects = Child(form.tvFolders.Nodes(0), "Projects")
+        projects.Expand()
+        Assert.IsTrue(Child(projects, "Website").Checked)
+        Assert.AreEqual("1 Folders Currently Selected", form.lblNoFolders.Text)
+        TestHost.StopOutlook()
+
+        doc.DocumentElement.SetAttribute("offline", "true")
+        doc.SelectSingleNode("//Folder[@name='Favorites']").ParentNode.RemoveChild(doc.SelectSingleNode("//Folder[@name='Favorites']"))
+        doc.Save(store)
+        TestHost.StartOutlook(store, True)
+        File.Delete(store)
+        Assert.AreEqual("Public Folders (Unavailable as Offline)", OpenMorningGoals().tvFolders.Nodes(1).Text)
+    End Sub
+
     ''' <summary>The new goals go right after the BODY tag, above the old text; without a BODY tag there is no result.</summary>
     <Test()> _
     Public Sub InsertTextToOldEmailPutsGoalsRightAfterBodyTag()
@@ -118,6 +155,15 @@ Public Class MorningGoalsTests
         Assert.AreEqual("<html><body><p>new</p><p>old</p></body></html>", _
             insert.Invoke(generator, New Object() {"<p>new</p>", "<html><body><p>old</p></body></html>"}))
         Assert.IsNull(insert.Invoke(generator, New Object() {"<p>new</p>", "<p>old</p>"}))
+    End Sub
+
+    ''' <summary>Two hidden markers on one line give a row each.</summary>
+    <Test()> _
+    Public Sub HiddenFieldsAreReadOnePerMarker()
+        Dim rows As DataTable = HTMLUtility.ExtractHiddenFieldsFromHTML( _
+            "<p><!--<MG>Subject=One;DateSent=1/06/2024</MG>--><!--<MG>Subject=Two;DateSent=2/06/2024</MG>--></p>", "MG")
+        Assert.AreEqual(New Object() {"One", #6/1/2024#, "Two", #6/2/2024#}, _
+            New Object() {rows.Rows(0)("Subject"), rows.Rows(0)("DateSent"), rows.Rows(1)("Subject"), rows.Rows(1)("DateSent")})
     End Sub
 
     ''' <summary>Each folder's summary collects the tables of that folder only, not of one whose name merely ends alike.</summary>

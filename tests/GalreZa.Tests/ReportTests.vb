@@ -62,6 +62,57 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
+    ''' In a folder named with "&amp;", its "Release Summary" post's text, with "&amp;" and "&lt;", becomes
+    ''' the release notes, and an estimate of 24 hours or more, on base items with no AdditionalItem
+    ''' field, adds to the accrued time.
+    ''' </summary>
+    <Test()> _
+    Public Sub ReleaseSummaryTakesNotesAsTextAndAccruesLongEstimates()
+        Dim form As frmReport = OpenReport("Website", 0)
+        Dim folder As Outlook.MAPIFolder = PublicFolder("Website").Folders.Add("R&D")
+        TestHost.App.ActiveExplorer().CurrentFolder = folder
+        For Each values As String() In New String()() {New String() {"Release Summary", "Fixes & <notes>", ""}, _
+                                                       New String() {"Big job", "", "24:00"}, New String() {"Small job", "", "1:30"}}
+            Dim post As Outlook.PostItem = CType(folder.Items.Add(Outlook.OlItemType.olPostItem), Outlook.PostItem)
+            post.Subject = values(0)
+            post.Body = values(1)
+            post.UserProperties.Add("EstimatedHours", Outlook.OlUserPropertyType.olText).Value = values(2)
+            post.Save()
+        Next
+        form.btnOK.PerformClick()
+
+        Dim xml As New Xml.XmlDocument
+        xml.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report.xml"))
+        Assert.AreEqual("zsSummary for R&D", xml.SelectSingleNode("//SummaryName").InnerText)
+        Assert.AreEqual("Fixes & <notes>", xml.SelectSingleNode("//ReleaseNotes").InnerText)
+        Assert.AreEqual(New String() {"1.00:00:00", "1.01:30:00"}, _
+            (From n As Xml.XmlNode In xml.SelectNodes("//Incident/AccruedTime") Select n.InnerText).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A string filter keeps the typed value in its box when the empty report is cancelled, and
+    ''' the totals count only the items that pass it.
+    ''' </summary>
+    <Test()> _
+    Public Sub FilterKeepsTheTypedValueAndTotalsOnlyTheFilteredItems()
+        Dim form As frmReport = OpenReport("Website\Release 1.1\zsCompleted", 0)
+        form.btnFilterBy.Checked = True
+        form.cboFilterBy.SelectedItem = form.cboFilterBy.Items.Cast(Of DataColumn)().Single(Function(c) c.ColumnName = "Status")
+        form.txtFilterValue.Text = "Completed"
+        Using answerer As New MessageBoxAnswerer(DialogResult.Cancel)
+            form.btnOK.PerformClick()
+            StringAssert.StartsWith("No Data", answerer.Texts.Single())
+        End Using
+        Assert.AreEqual("Completed", form.txtFilterValue.Text)
+
+        TestHost.App.ActiveExplorer().CurrentFolder = PublicFolder("Website", "Release 1.0")
+        form.btnOK.PerformClick()
+        Dim body As String = Inspector().Controls(0).Text
+        Assert.That(body, Does.Contain("Set up web server").And.Not.Contain("Home page layout"))
+        Assert.That(body, Does.Contain("10:15").And.Not.Contain("17:30"))
+    End Sub
+
+    ''' <summary>
     ''' Cancel in the date dialog makes nothing; OK chains the releases from the chosen Monday
     ''' through the working hours: 17:30 h end Tuesday, 3:00 h more end Wednesday. No warning
     ''' (TestHost fails the test on any message box).
