@@ -4,7 +4,7 @@ namespace LanneTor.Components.Windows.Forms
 {
 	public class PasswordTextBox : System.Windows.Forms.TextBox
 	{
-		private const int extendedStylePassword = 0x0020;
+		private const int passwordStyle = 0x0020;
 
 		public PasswordTextBox()
 		{
@@ -18,8 +18,8 @@ namespace LanneTor.Components.Windows.Forms
 				// CreateParams is read when the window handle is created, so the masking style bit
 				// is present from the start.
 				CreateParams args = base.CreateParams;
-				//Add the extended style	
-				args.Style |= extendedStylePassword;
+				//Add the password style	
+				args.Style |= passwordStyle;
 				return args;
 			} 
 		}
