@@ -103,9 +103,9 @@ namespace LanneTor.Components.Windows.Forms.Wizards
     /// page sits on a form that is not a WizardForm, and NullReferenceException if it has no parent
     /// form yet.
     /// </summary>
-    public virtual void ButtonClick(Buttons Button)
+    public virtual void ButtonClick(Buttons button)
     {
-      ((WizardForm)this.ParentForm).ButtonClick(Button);
+      ((WizardForm)this.ParentForm).ButtonClick(button);
     }
 
     #endregion
