@@ -12,14 +12,14 @@ Public Class Conclusion
 
     Private Sub installPleaseShow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles installPleaseShow.Click
         ' Each click opens another modeless window.
-        Dim x As New TutorialShowNewVersionReport
-        x.Show()
+        Dim newVersionReport As New TutorialShowNewVersionReport
+        newVersionReport.Show()
     End Sub
 
     Private Sub completeReleaseShow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles completeReleaseShow.Click
 
-        Dim y As New TutorialShowCompleteTheRelease
-        y.Show()
+        Dim completeTheRelease As New TutorialShowCompleteTheRelease
+        completeTheRelease.Show()
 
     End Sub
 

@@ -7,7 +7,7 @@ Public Class CreatingReleasePlan
     Private Sub estimatingShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles estimatingShow.Click
         ' Show is modeless, so the wizard stays usable and each click opens another demonstration
         ' window.
-        Dim previewForm As New TutorialShowEsimateIncident
+        Dim previewForm As New TutorialShowEstimateIncident
         previewForm.Show()
     End Sub
 

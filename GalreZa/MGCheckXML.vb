@@ -129,7 +129,7 @@ Public Class MGCheckXML
         Me.Namespace = "http://tempuri.org/Schema.xsd"
         Locale = New System.Globalization.CultureInfo("en-AU")
         ' Filters and Select on folder names ignore case, and compare text under the fixed en-AU
-        ' locale set below.
+        ' locale set above.
         CaseSensitive = False
         EnforceConstraints = True
 

@@ -169,8 +169,7 @@ Public Class MorningGoalsGenerator
         ' Written only after the traversal has added this run's checked folders. The public
         ' list is written only when Exchange can be reached.
         MGCheckLocalFolders.WriteXml(MGCheckFileNameLocalFolders)
-        Dim lEXM As eXtremeEmails = eXtremeEmails.GetInstance()
-        If lEXM.CanAccessExchange Then
+        If eXtremeEmails.GetInstance().CanAccessExchange Then
             MGCheckPublicFolders.WriteXml(MGCheckFileNamePublicFolders)
         End If
         OnProgressChanged(New ProgressChangedEventArgs("Applying XSL Transformation", 70))
@@ -262,7 +261,6 @@ Public Class MorningGoalsGenerator
                 lMGCheckFolder.FolderName = lPathName
                 MGCheckLocalFolders.MGCheck.AddMGCheckRow(lMGCheckFolder)
                 tempTable.TableName = lPathName
-                tempTable.TableName = lPathName
                 Dim tableAlreadyExists As Boolean = False
                 Dim currDataTable As DataTable
                 For Each currDataTable In pDataSet.Tables
@@ -315,12 +313,12 @@ Public Class MorningGoalsGenerator
     End Function
 
     ' This is a quick hack. This should be put in a plain text file/xml document for easy editing in future.
-    Public Function parentFolders(ByVal oFolder As String) As String
+    Public Function parentFolders(ByVal folderPath As String) As String
         ' Reduces an Outlook folder path to the slash form used in table and summary names.
         ' "\\Public Folders\All Public Folders\Team\Bugs" splits to a last part of "Team\Bugs"
         ' and gives "Team/Bugs". "\\Personal Folders\Projects\Alpha" has no split match, so
         ' the regex strips "\\Personal Folders\" and it gives "Projects/Alpha".
-        Dim oPath() As String = Split(oFolder, "\Public Folders\All Public Folders\", -1, CompareMethod.Binary)
+        Dim oPath() As String = Split(folderPath, "\Public Folders\All Public Folders\", -1, CompareMethod.Binary)
         Dim regexObj As Regex = New Regex("\\\\(.*?)\\")
         Dim sourcestring As String = oPath(oPath.Length - 1)
         Dim matchResults As Match = regexObj.Match(sourcestring)
@@ -333,7 +331,7 @@ Public Class MorningGoalsGenerator
     End Function
 
     Public Sub CreateEmail(ByVal email As String, ByVal pIncludePriorMorningGoals As Boolean)
-        Dim goalCount As Integer
+        Dim itemIndex As Integer
         Dim strEmailBody As String
         Dim sentItemsFolder As MAPIFolder = basGlobals.gOutlookApp.GetNamespace("MAPI").GetDefaultFolder(OlDefaultFolders.olFolderSentMail)
         Dim myNewMail As MailItem
@@ -344,11 +342,11 @@ Public Class MorningGoalsGenerator
             Try
                 OnProgressChanged(New ProgressChangedEventArgs("Including Previous Morning Goals", 90))
 
-                Dim previousMorningGoalsMessageID As String = Configuration.PreviousMorningGoalsEntryID
+                Dim previousMorningGoalsEntryID As String = Configuration.PreviousMorningGoalsEntryID
                 ' When an ID is stored, the subject search is not used even if that item is
                 ' gone or unsent. A new mail is started instead.
-                If previousMorningGoalsMessageID <> String.Empty Then
-                    previousMorningGoal = GetSentItem(previousMorningGoalsMessageID)
+                If previousMorningGoalsEntryID <> String.Empty Then
+                    previousMorningGoal = GetSentItem(previousMorningGoalsEntryID)
 
                     If previousMorningGoal IsNot Nothing AndAlso previousMorningGoal.Sent Then
                         morningGoalSent = True
@@ -361,8 +359,8 @@ Public Class MorningGoalsGenerator
                     ' latest prior goals email. Other item types are skipped.
                     sentItems.Sort("Created", True)
 
-                    For goalCount = 1 To sentItems.Count
-                        Dim item As MailItem = TryCast(OutlookItem.Create(sentItems(goalCount)), MailItem)
+                    For itemIndex = 1 To sentItems.Count
+                        Dim item As MailItem = TryCast(OutlookItem.Create(sentItems(itemIndex)), MailItem)
 
                         If item IsNot Nothing Then
                             previousMorningGoal = item
@@ -408,12 +406,12 @@ Public Class MorningGoalsGenerator
         RaiseEvent MailCreationCompleted(myNewMail)
     End Sub
 
-    Private Function GetSentItem(ByVal previousMorningGoalsMessageID As String) As MailItem
+    Private Function GetSentItem(ByVal previousMorningGoalsEntryID As String) As MailItem
         Try
             ' GetItemFromID raises COMException when the entry no longer exists. Either
             ' failure yields Nothing, so a new email is created.
             Return CType(OutlookItem.Create( _
-                basGlobals.gOutlookApp.Session.GetItemFromID(previousMorningGoalsMessageID, Missing.Value)), MailItem)
+                basGlobals.gOutlookApp.Session.GetItemFromID(previousMorningGoalsEntryID, Missing.Value)), MailItem)
         Catch ex As COMException
             ' Previous Morning Goals were deleted by the user
             Return Nothing
@@ -444,8 +442,8 @@ Public Class MorningGoalsGenerator
         xmldoc.AppendChild(xmldoc.CreateXmlDeclaration("1.0", "utf-8", "yes"))
         ' Points at the same morninggoals.xsl that transformXSL loads; the transform itself
         ' does not use this instruction.
-        Dim XSLTransform As XmlProcessingInstruction = xmldoc.CreateProcessingInstruction("xml-stylesheet", "type=""text/xsl"" href=""morninggoals.xsl""")
-        xmldoc.AppendChild(XSLTransform)
+        Dim styleSheetInstruction As XmlProcessingInstruction = xmldoc.CreateProcessingInstruction("xml-stylesheet", "type=""text/xsl"" href=""morninggoals.xsl""")
+        xmldoc.AppendChild(styleSheetInstruction)
 
         xmldoc.AppendChild(xmldoc.CreateElement("MorningGoals"))
 
@@ -488,14 +486,14 @@ Public Class MorningGoalsGenerator
         Next
 
         Try
-            Dim selectedItemHeader As Object = xmldoc.CreateElement("SelectedItems")
+            Dim selectedItemHeader As XmlElement = xmldoc.CreateElement("SelectedItems")
             ' If there is no "zsSelectedItems" table, the lookup yields Nothing, the parse
             ' fails and the catch below drops the SelectedItems element.
             Dim selectedItemTable As DataTable = ds.Tables("zsSelectedItems")
-            parseTableIntoXml(ds, selectedItemTable, xmldoc, CType(selectedItemHeader, XmlElement))
+            parseTableIntoXml(ds, selectedItemTable, xmldoc, selectedItemHeader)
 
             '"Selected" Incidents table
-            xmldoc.DocumentElement.AppendChild(CType(selectedItemHeader, XmlNode))
+            xmldoc.DocumentElement.AppendChild(selectedItemHeader)
         Catch ex As System.Exception ' catches anything
         End Try
 
@@ -505,25 +503,24 @@ Public Class MorningGoalsGenerator
     ''' <summary>
     ''' Writes one Item element per row, with each column as an attribute.
     ''' </summary>
-    Private Function parseTableIntoXml(ByVal originalDataset As DataSet, ByVal tableName As DataTable, ByVal xmldoc As XmlDocument, ByVal itemHeader As XmlElement) As Integer
-        Dim i As Integer = 0
-        For indexTwo As Integer = i To tableName.Rows.Count - 1
+    Private Function parseTableIntoXml(ByVal originalDataset As DataSet, ByVal table As DataTable, ByVal xmldoc As XmlDocument, ByVal itemHeader As XmlElement) As Integer
+        For rowIndex As Integer = 0 To table.Rows.Count - 1
             Dim itemElement As XmlElement = xmldoc.CreateElement("Item")
 
-            For indexOne As Integer = 0 To originalDataset.Tables(tableName.TableName).Columns.Count - 1
+            For columnIndex As Integer = 0 To originalDataset.Tables(table.TableName).Columns.Count - 1
                 ' Outlook uses 1/1/4501 as its "no date" value, so it is written as empty. Both
                 ' sides are formatted in the current culture.
-                If originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName = "DateRequired" And tableName.Rows(indexTwo)(indexOne).ToString() = New Date(4501, 1, 1).ToString() Then
-                    itemElement.SetAttribute(originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName, "")
+                If originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName = "DateRequired" And table.Rows(rowIndex)(columnIndex).ToString() = New Date(4501, 1, 1).ToString() Then
+                    itemElement.SetAttribute(originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName, "")
                 Else
-                    itemElement.SetAttribute(originalDataset.Tables(tableName.TableName).Columns(indexOne).ColumnName, CStr(tableName.Rows(indexTwo)(indexOne)))
+                    itemElement.SetAttribute(originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName, CStr(table.Rows(rowIndex)(columnIndex)))
                 End If
             Next
             itemHeader.AppendChild(itemElement)
         Next
     End Function
 
-    Public Function getFirstSummary(ByVal OrginalDataset As DataSet, ByVal header As XmlElement, ByVal summaryHeader As XmlElement, ByVal columnIndex As Integer, ByVal currentRow As DataRow, ByVal xmldoc As XmlDocument) As XmlElement
+    Public Function getFirstSummary(ByVal originalDataset As DataSet, ByVal header As XmlElement, ByVal summaryHeader As XmlElement, ByVal columnIndex As Integer, ByVal currentRow As DataRow, ByVal xmldoc As XmlDocument) As XmlElement
         header.SetAttribute("name", CStr(currentRow(0)))
 
         If (currentRow(0).ToString() <> "Inbox") And (currentRow(0) <> "zxSelectedItems") Then
@@ -543,23 +540,23 @@ Public Class MorningGoalsGenerator
 
         ' Each summary column becomes a child element named after the column, so column names
         ' must be valid XML names.
-        Dim dataElement As XmlElement = xmldoc.CreateElement(OrginalDataset.Tables("MorningGoalsSummary").Columns(columnIndex).ColumnName)
+        Dim dataElement As XmlElement = xmldoc.CreateElement(originalDataset.Tables("MorningGoalsSummary").Columns(columnIndex).ColumnName)
         dataElement.InnerText = CStr(currentRow(columnIndex))
         summaryHeader.AppendChild(dataElement)
 
         Return dataElement
     End Function
 
-    Public Function transformXSL(ByVal transformedXML As Object) As String
-        Dim xLoad As XslTransform = New XslTransform()
+    Public Function transformXSL(ByVal sourceXml As Object) As String
+        Dim xslt As XslTransform = New XslTransform()
         ' When BaseDirectory ends with a backslash, FileInfo sees an empty file name and
         ' Directory is the base directory itself. For "C:\App\" the stylesheet is read from
         ' "C:\App\morninggoals.xsl".
         Dim objFileInfo As FileInfo = New FileInfo(AppDomain.CurrentDomain.BaseDirectory)
-        xLoad.Load(System.IO.Path.Combine(objFileInfo.Directory.FullName, "morninggoals.xsl"))
+        xslt.Load(System.IO.Path.Combine(objFileInfo.Directory.FullName, "morninggoals.xsl"))
 
         Dim sw As StringWriter = New StringWriter(New StringBuilder())
-        xLoad.Transform(transformedXML, Nothing, sw)
+        xslt.Transform(sourceXml, Nothing, sw)
 
         Return sw.ToString()
     End Function

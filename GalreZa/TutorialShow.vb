@@ -21,7 +21,7 @@ Public MustInherit Class TutorialShowBase
 
 End Class
 
-Public Class TutorialShowEsimateIncident
+Public Class TutorialShowEstimateIncident
     Inherits TutorialShowBase
     Public Sub New()
         MyBase.New("Estimating an Incident")

@@ -107,7 +107,7 @@ Public Class frmMorningGoals
         Dim pMapiFolder As MAPIFolder
 
         Dim pNode As TreeNode
-        Dim oFolders As MAPIFolder
+        Dim oPublicFolders As MAPIFolder
         Dim i As Integer
 
         Try
@@ -182,11 +182,11 @@ Public Class frmMorningGoals
                 End Try
             Else
                 'Not online so replace folder tree with favourites only.
-                oFolders = [NameSpace].Folders("Public Folders")
+                oPublicFolders = [NameSpace].Folders("Public Folders")
                 ' Offline, only Favorites is shown. If it is missing, a red placeholder node
                 ' stands in, and tvFolders_AfterChecked refuses to tick it.
                 Try
-                    pMapiFolder = CType(oFolders.Folders("Favorites"), MAPIFolder)
+                    pMapiFolder = CType(oPublicFolders.Folders("Favorites"), MAPIFolder)
                 Catch ex As System.Runtime.InteropServices.COMException
                     pMapiFolder = Nothing
                 End Try
@@ -206,7 +206,7 @@ Public Class frmMorningGoals
                     pNode.ForeColor = Color.Red
                     tvFolders.Nodes.Add(pNode)
                 End If
-                ReleaseComObject(oFolders)
+                ReleaseComObject(oPublicFolders)
             End If
 
             ' This code checks for selected emails
@@ -224,7 +224,7 @@ Public Class frmMorningGoals
 
             ' The Tag keeps the unformatted template, so the text can be rebuilt with a new count
             ' at any time.
-            chkIncludeSelection.Text = CType(chkIncludeSelection.Tag, String).Format(chkIncludeSelection.Tag, i)
+            chkIncludeSelection.Text = String.Format(chkIncludeSelection.Tag, i)
 
             ' pNode is now the last root node added, so only saved paths beneath that node are
             ' resolved there (see doCheckPreviousMGItems). The public table uses the same node.
@@ -234,12 +234,12 @@ Public Class frmMorningGoals
                 FoldersSelected += doCheckPreviousMGItems(mPublicSelection, pNode)
             End If
 
-            lblNoFolders.Text = CType(lblNoFolders.Tag, String).Format(lblNoFolders.Tag, FoldersSelected)
+            lblNoFolders.Text = String.Format(lblNoFolders.Tag, FoldersSelected)
 
             TimeEnd = Now
 
             ' Display Time used to load
-            lblTimeTaken.Text = CType(lblTimeTaken.Tag, String).Format(lblTimeTaken.Tag, DateDiff(DateInterval.Second, TimeStart, TimeEnd), FolderCount)
+            lblTimeTaken.Text = String.Format(lblTimeTaken.Tag, DateDiff(DateInterval.Second, TimeStart, TimeEnd), FolderCount)
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbNewLine & "Or cannot access Exchange Server", strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -270,7 +270,7 @@ Public Class frmMorningGoals
             FoldersSelected -= 1
         End If
 
-        lblNoFolders.Text = CType(lblNoFolders.Tag, String).Format(lblNoFolders.Tag, FoldersSelected)
+        lblNoFolders.Text = String.Format(lblNoFolders.Tag, FoldersSelected)
 
     End Sub
 
@@ -324,10 +324,8 @@ Public Class frmMorningGoals
     ''' <param name="MainNode">Node</param>
     Private Sub CheckOnPreviouslySelectedMorningGoalsFolders(ByVal FolderName() As String, ByVal MainNode As TreeNode)
         Dim i As Integer
-        Dim CheckTheNodes As TreeNode = New TreeNode
+        Dim currentNode As TreeNode = MainNode
         Dim last As Boolean
-
-        CheckTheNodes = MainNode
 
         ' FolderName is a saved path split on "/". The first two tokens are skipped and matching
         ' starts below MainNode. Only the last token's node is ticked; earlier ones are just
@@ -339,8 +337,8 @@ Public Class frmMorningGoals
                 last = True
             End If
 
-            If Not (CheckNodes(FolderName(i), CheckTheNodes, last) Is Nothing) Then
-                CheckTheNodes = CheckNodes(FolderName(i), CheckTheNodes, last)
+            If Not (CheckNodes(FolderName(i), currentNode, last) Is Nothing) Then
+                currentNode = CheckNodes(FolderName(i), currentNode, last)
             End If
         Next
     End Sub
@@ -352,19 +350,17 @@ Public Class frmMorningGoals
     ''' <param name="MainNode">Node</param>
     ''' <param name="Checked">Check for Checked</param>
     Private Function CheckNodes(ByVal FolderName As String, ByVal MainNode As TreeNode, ByVal Checked As Boolean) As TreeNode
-        Dim i As TreeNode = New TreeNode
-
-        For Each i In MainNode.Nodes
+        For Each node As TreeNode In MainNode.Nodes
             ' Node text carries a count suffix such as "Sales (12)", so names are matched by
             ' prefix. The first sibling whose text starts with the name wins.
-            If i.Text.StartsWith(FolderName) Then
+            If node.Text.StartsWith(FolderName) Then
                 If Checked = True Then
-                    i.Checked = True
+                    node.Checked = True
                     numberSelectedFolders += 1
                 End If
-                i.Expand()
+                node.Expand()
 
-                CheckNodes = i
+                CheckNodes = node
                 Exit For
             End If
         Next
@@ -463,7 +459,7 @@ Public Class frmMorningGoals
         End Try
     End Sub
 
-    Private Sub readFolderName(ByVal pFolderName As MAPIFolder, ByVal pParentNode As TreeNode, ByVal pPathName As String)
+    Private Sub readFolderName(ByVal pFolder As MAPIFolder, ByVal pParentNode As TreeNode, ByVal pPathName As String)
 
         Try
             Dim oFolders As Microsoft.Office.Interop.Outlook.Folders
@@ -478,7 +474,7 @@ Public Class frmMorningGoals
             ' Get sub folders of parent
 
             'Access the Folders collection of this folder.
-            oFolders = pFolderName.Folders
+            oFolders = pFolder.Folders
             'Enumerate the Folders collection
             For i = 1 To oFolders.Count
                 Dim sf As FolderEntry = Nothing
@@ -540,17 +536,15 @@ Public Class frmMorningGoals
 
                 ChildNodePathName = OutlookFolder.GetShortPath(ChildNodePathName)
 
-                Dim filterPath As String = ChildNodePathName
-
                 If Not (mLocalSelection Is Nothing) Then
-                    If mLocalSelection.Select("FolderName='" & filterPath & "'").Length > 0 Then
+                    If mLocalSelection.Select("FolderName='" & ChildNodePathName & "'").Length > 0 Then
                         ChildNode.Checked = True
                         numberSelectedFolders += 1
                     End If
                 End If
 
                 If Not (mPublicSelection Is Nothing) Then
-                    If mPublicSelection.Select("FolderName='" & filterPath & "'").Length > 0 Then
+                    If mPublicSelection.Select("FolderName='" & ChildNodePathName & "'").Length > 0 Then
                         ChildNode.Checked = True
                         numberSelectedFolders += 1
                     End If
