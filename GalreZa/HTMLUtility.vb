@@ -6,19 +6,18 @@ Public Class HTMLUtility
     ''' </summary>
     Public Shared Function ExtractHiddenFieldsFromHTML(ByVal pHTML As String, _
                                                        ByVal pHiddenTagMatch As String) As System.Data.DataTable
-        Dim DummySubject As New DataColumn("Subject", GetType(System.String))
-        Dim DummyDS As DataSet
-        Dim DummyDC As DataColumn
+        Dim dcSubject As New DataColumn("Subject", GetType(System.String))
+        Dim dcDateSent As DataColumn
         Dim drowAdd As DataRow
         Dim dtabSearchResults As DataTable
         Dim i As Integer
 
-        DummyDC = New DataColumn("DateSent", GetType(System.DateTime))
+        dcDateSent = New DataColumn("DateSent", GetType(System.DateTime))
 
         'Now, create the results to return
         dtabSearchResults = New DataTable()
-        dtabSearchResults.Columns.Add(DummySubject)
-        dtabSearchResults.Columns.Add(DummyDC)
+        dtabSearchResults.Columns.Add(dcSubject)
+        dtabSearchResults.Columns.Add(dcDateSent)
 
         ' This expression supplies a pattern to search the passed-in HTML
         ' for the maching pHiddenTagMatch.Subject and .DateSent values.
@@ -34,7 +33,7 @@ Public Class HTMLUtility
         regHTML = New System.Text.RegularExpressions.Regex(
                 "(" & Chr(60) & "!--" & Chr(60) & pHiddenTagMatch & ">Subject=)(.*?(?=" & _
                 ";DateSent=))(" & _
-                ";DateSent=)(.*?(?=" & Chr(60) & "/" & pHiddenTagMatch & "" & _
+                ";DateSent=)(.*?(?=" & Chr(60) & "/" & pHiddenTagMatch & _
                 ">-->))", _
                 System.Text.RegularExpressions.RegexOptions.IgnorePatternWhitespace _
            )
@@ -45,10 +44,10 @@ Public Class HTMLUtility
         For i = 0 To aryMatches.Count - 1
             ' Add a row to the table for the values.
             drowAdd = dtabSearchResults.NewRow()
-            drowAdd(DummySubject) = (CType(aryMatches.Item(i).Groups.Item(iCapturedSubject), System.Text.RegularExpressions.Capture)).ToString()
+            drowAdd(dcSubject) = aryMatches.Item(i).Groups.Item(iCapturedSubject).ToString()
             ' The column is typed DateTime, so the text is converted on assignment, and text that
             ' won't convert throws.
-            drowAdd(DummyDC) = (CType(aryMatches.Item(i).Groups.Item(iCapturedDateSent), System.Text.RegularExpressions.Capture)).ToString()
+            drowAdd(dcDateSent) = aryMatches.Item(i).Groups.Item(iCapturedDateSent).ToString()
             dtabSearchResults.Rows.Add(drowAdd)
         Next
 

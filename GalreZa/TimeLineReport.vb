@@ -11,13 +11,12 @@ Public Class TimeLineReport
 
     Friend Shared Function Generate(ByVal dateStart As Date)
         Try
-            Dim drowROITimeLine As TimeLineDataSet = New TimeLineDataSet
+            Dim timeLineData As TimeLineDataSet = New TimeLineDataSet
 
             'recupera i dati dalle cartelle di zsSummary
-            Dim destDate As Date = dateStart
             ' The first release starts from the chosen date, so every end date is projected
             ' forward from it.
-            FillTimeLineDataSet(destDate, drowROITimeLine)
+            FillTimeLineDataSet(dateStart, timeLineData)
 
             'open excel
             Dim excelApp As New Excel.Application
@@ -36,7 +35,7 @@ Public Class TimeLineReport
             Dim ws As Microsoft.Office.Interop.Excel.Worksheet = CType(wb.Sheets(1), Excel.Worksheet)
 
             ' Fill the time Line
-            Dim limit As ProjectLimit = GetProjectLimit(drowROITimeLine)
+            Dim limit As ProjectLimit = GetProjectLimit(timeLineData)
             ' DateDiff counts month boundaries crossed, so 31 Jan to 1 Feb is one month.
             Dim numberOfMonth As Integer = DateDiff(DateInterval.Month, limit.StartDate, CDate(limit.EndDate))
 
@@ -60,18 +59,18 @@ Public Class TimeLineReport
             Dim r As Microsoft.Office.Interop.Excel.Range
 
             'tabella sottostante rappresenta le release con le date inizio e fine
-            For Each drowData1 As TimeLineDataSet.ReleaseTimeLineRow In drowROITimeLine.ReleaseTimeLine.Rows
-                ExcelWrapper.GetRange(column, row, ws).Value = drowData1.ReleaseName
+            For Each drowRelease As TimeLineDataSet.ReleaseTimeLineRow In timeLineData.ReleaseTimeLine.Rows
+                ExcelWrapper.GetRange(column, row, ws).Value = drowRelease.ReleaseName
                 row = row + 1
 
-                If Not drowData1.IsReleaseDescriptionNull Then _
-                 ExcelWrapper.GetRange(column, row, ws).Value = drowData1.ReleaseDescription
+                If Not drowRelease.IsReleaseDescriptionNull Then _
+                 ExcelWrapper.GetRange(column, row, ws).Value = drowRelease.ReleaseDescription
 
                 row = row + 2
 
                 ' get the offset of the start
-                startOffset = DateDiff(DateInterval.WeekOfYear, limit.StartDate, drowData1.StartDate)
-                endOffset = DateDiff(DateInterval.WeekOfYear, limit.StartDate, drowData1.EndDate)
+                startOffset = DateDiff(DateInterval.WeekOfYear, limit.StartDate, drowRelease.StartDate)
+                endOffset = DateDiff(DateInterval.WeekOfYear, limit.StartDate, drowRelease.EndDate)
 
                 ' Row 4 is week zero of the grid. A release starting 2 weeks after the project
                 ' start and ending 5 weeks after fills rows 6 to 8, with its end date in row
@@ -87,7 +86,7 @@ Public Class TimeLineReport
                     r.Interior.ColorIndex = 6
                     r.Interior.Pattern = Excel.Constants.xlSolid
                     If difference = 1 Then
-                        r.Value = "-> " & drowData1.EndDate.Date
+                        r.Value = "-> " & drowRelease.EndDate.Date
                     End If
                     row = row + 1
                     difference = difference - 1
@@ -165,9 +164,9 @@ Public Class TimeLineReport
             End If
 
             releaseEndDate = GetReleaseEndDate(releaseSubFolder, releaseStartDate)
-            ' get the subs then get the zsClosed of this folder
+            ' get the subfolders, then the zsCompleted folder of this release
             Dim subfolders As Outlook.Folders = releaseSubFolder.Folders
-            ' does the zzcomplete folder exist
+            ' does the zsCompleted folder exist
             If OutlookFolder.FolderExists(subfolders, "zsCompleted") Then
                 Dim zsTempCompletedFolder As Outlook.MAPIFolder
                 zsTempCompletedFolder = releaseSubFolder.Folders.Item("zsCompleted")

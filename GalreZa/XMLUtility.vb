@@ -44,7 +44,7 @@ Public Class XMLUtility
         ' </VersionInfo> ==========================================
 
         ' <ReleaseNotes> ==========================================
-        ReleaseNotes.InnerText = addReleaseNotes()
+        ReleaseNotes.InnerText = GetReleaseNotes()
         DATASETroot.AppendChild(ReleaseNotes)
         ' </ReleaseNotes> =========================================
         Return document
@@ -55,10 +55,10 @@ Public Class XMLUtility
     ''' Returns the body of the last post in the current folder whose subject is exactly
     ''' "Release Summary", or an empty string when there is none.
     ''' </summary>
-    Public Shared Function addReleaseNotes() As String
+    Public Shared Function GetReleaseNotes() As String
 
         Dim folder As Outlook.MAPIFolder = gOutlookApp.ActiveExplorer.CurrentFolder()
-        Dim strRelaseNotes As String = String.Empty
+        Dim strReleaseNotes As String = String.Empty
         Dim outlookItemCount As Integer = folder.Items.Count
 
         For i As Integer = 1 To outlookItemCount
@@ -66,10 +66,10 @@ Public Class XMLUtility
                 OutlookItem.Create(folder.Items.Item(i))
             ' we make sure that the item is a "Release Summary"
             If TypeOf currentOutlookItem Is PostItem And currentOutlookItem.Subject = "Release Summary" Then
-                strRelaseNotes = currentOutlookItem.Body
+                strReleaseNotes = currentOutlookItem.Body
             End If
         Next
-        Return strRelaseNotes
+        Return strReleaseNotes
 
     End Function
 

@@ -15,11 +15,10 @@ Public Class frmReport
     End Sub
 
     Public Sub FillList()
-        Dim pDir As String = _ReportDirectory
-        GalreZa.FileList.GetDataSet(pDir, ReportList1)
-        ReportList1.ReportList.AddReportListRow(0, "Microsoft Excel Timeline Report", 1)
-        ReportList1.ReportList.AddReportListRow(1, "Microsoft Excel Graph Employee Hours", 1)
-        ReportList1.ReportList.AddReportListRow(2, "Microsoft Excel Graph Project Hours", 1)
+        GalreZa.FileList.GetDataSet(_ReportDirectory, ReportList1)
+        ReportList1.ReportList.AddReportListRow(ExcelReportName.Excel_Timeline_Report, "Microsoft Excel Timeline Report", ReportType.EXCEL)
+        ReportList1.ReportList.AddReportListRow(ExcelReportName.Excel_GraphEmployeeHours_Report, "Microsoft Excel Graph Employee Hours", ReportType.EXCEL)
+        ReportList1.ReportList.AddReportListRow(ExcelReportName.Excel_GraphProjectHours_Report, "Microsoft Excel Graph Project Hours", ReportType.EXCEL)
 
         ReportList1.AcceptChanges()
         ' Mono's bound combo box selects nothing by itself; OK needs a selected report.
@@ -37,11 +36,11 @@ Public Class frmReport
         selectedRow = CType(CType(Me.ReportList.SelectedItem, System.Data.DataRowView).Row, ReportList.ReportListRow)
 
         ' ReportType 0 is an XSLT email report and 1 is an Excel report. Other values do nothing.
-        If CType(selectedRow.ReportType, Integer) = 0 Then
+        If selectedRow.ReportType = ReportType.XSL_EMAIL Then
 
             GenerateReportEmail()
 
-        ElseIf CType(selectedRow.ReportType, Integer) = 1 Then
+        ElseIf selectedRow.ReportType = ReportType.EXCEL Then
 
             ' For Excel entries, the FileName column is read as an ExcelReportName value rather
             ' than a path.
@@ -103,15 +102,14 @@ Public Class frmReport
 
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim comp As Integer = 0
-            Dim reportIndex As String
+            Dim xslPath As String
 
             ' Column 0 of the selected row is passed to the generator as the report key and is
             ' also read as a file for the subject line.
-            reportIndex = ReportList.SelectedItem.Row.Item(0).ToString
+            xslPath = ReportList.SelectedItem.Row.Item(0).ToString
 
             'check to see if file selected
-            If reportIndex = String.Empty Then
+            If xslPath = String.Empty Then
                 MessageBox.Show("Cannot locate the file you specified", _
                                 strProductName & _
                                 "-File Not Found", _
@@ -125,9 +123,6 @@ Public Class frmReport
             End If
 
             Dim folderPath As String = gOutlookApp.ActiveExplorer.CurrentFolder.FolderPath
-            Dim XSLTPath As String
-
-            XSLTPath = "Release Summary"
 
             '---------filter
             Dim strFilter As String = String.Empty
@@ -172,7 +167,7 @@ Public Class frmReport
             Dim progressForm As New CYVETO.Framework.WindowsUI.ProgressForm("Report Generation Status")
             ' The generator receives these six arguments by position, so their order must match
             ' what ReportGenerator reads.
-            Dim progressFormArgs() As Object = New Object(5) {btnUseSelection, strFilter, reportIndex, strSortBy, strCustomFilter, folderPath}
+            Dim progressFormArgs() As Object = New Object(5) {btnUseSelection, strFilter, xslPath, strSortBy, strCustomFilter, folderPath}
 
             progressForm.ShowExceptionsAndPause = False
             ' ThrowExceptions lets errors from the generator reach this method. A
@@ -193,7 +188,7 @@ Public Class frmReport
                 mi.HTMLBody = strFilter
                 mi.BodyFormat = Outlook.OlBodyFormat.olFormatHTML
 
-                mi.Subject = GetReportSubjectFromFile(reportIndex, folderPath)
+                mi.Subject = GetReportSubjectFromFile(xslPath, folderPath)
                 Me.Close()
                 mi.Display()
 
@@ -244,7 +239,7 @@ Public Class frmReport
             reportSubject = myMatches.Item(counter).Groups.Item(1).ToString
         Next
 
-        Return reportSubject & " " & ParentName & ""
+        Return reportSubject & " " & ParentName
 
     End Function
 
@@ -289,26 +284,23 @@ Public Class frmReport
                                                 ByVal pXSLTPath As String, ByVal pSortBy As String, _
                                                 ByVal pFilterBy As String) As String
 
-        Dim strReportXML As New System.Text.StringBuilder
-        Dim gTotal As ReportTotal
-
-        Dim strFolderPath As String
+        Dim grandTotal As ReportTotal
 
         Dim pApp As Outlook.Application = gOutlookApp
 
         Dim m As MailItem = OutlookItem.Create(pApp.CreateItem(Outlook.OlItemType.olMailItem))
 
         Dim Cnt As Long
-        Dim strEndTime As String = "0:00"
-        Dim strTimeSum As String = "0:00"
+        Dim strTotalEstimatedTime As String = "0:00"
+        Dim strTotalActualTime As String = "0:00"
 
         Dim dtIncidents As DataTable = basCYVETOUtils.CreateIncidentSummaryTable()
 
-        Dim mnStopwatch As Outlook.MAPIFolder
+        Dim completedFolder As Outlook.MAPIFolder
         Try
             ' The "zsCompleted" subfolder is optional. Its absence raises a COMException, which is
             ' ignored, and only the folder's own items are used.
-            mnStopwatch = pFolder.Folders.Item("zsCompleted")
+            completedFolder = pFolder.Folders.Item("zsCompleted")
         Catch ex As System.Runtime.InteropServices.COMException
             'do nothing
         End Try
@@ -319,8 +311,8 @@ Public Class frmReport
 
         If pSelection Is Nothing Then
             realIncidents = basCYVETOUtils.AddOutlookItemsToDataView(dtIncidents, pFolder.Items)
-            If Not mnStopwatch Is Nothing Then
-                realIncidents = basCYVETOUtils.AddOutlookItemsToDataView(dtIncidents, mnStopwatch.Items)
+            If Not completedFolder Is Nothing Then
+                realIncidents = basCYVETOUtils.AddOutlookItemsToDataView(dtIncidents, completedFolder.Items)
             End If
         Else
             realIncidents = basCYVETOUtils.AddOutlookItemsToDataView(dtIncidents, pSelection)
@@ -352,24 +344,24 @@ Public Class frmReport
         'Get Data 
         '------------------------------------------------------------------------------------------------
         Dim ofFolder As New OutlookFolder(pFolder)
-        Dim strProjectGuid As String
-        strProjectGuid = ofFolder.GetFolderURL()
+        Dim strFolderURL As String
+        strFolderURL = ofFolder.GetFolderURL()
         ofFolder = Nothing
 
         Dim BaseTotal As ReportTotal
         Dim AdditionalTotal As ReportTotal
         ' Base items are those whose AdditionalItem is 'False', empty or null. Any other value
         ' other than 'True' falls into neither total.
-        BaseTotal = GenerateSummaryTotal(New DataView(dtIncidents), strEndTime, strTimeSum, _
+        BaseTotal = GenerateSummaryTotal(New DataView(dtIncidents), strTotalEstimatedTime, strTotalActualTime, _
                                          "AdditionalItem='False' OR AdditionalItem='' OR AdditionalItem IS NULL")
-        AdditionalTotal = GenerateSummaryTotal(New DataView(dtIncidents), strEndTime, strTimeSum, _
+        AdditionalTotal = GenerateSummaryTotal(New DataView(dtIncidents), strTotalEstimatedTime, strTotalActualTime, _
                                                "AdditionalItem='True'")
 
-        gTotal.Estimated = basCYVETOUtils.PadMinutesWithZero(strEndTime)
-        gTotal.Actual = basCYVETOUtils.PadMinutesWithZero(strTimeSum)
+        grandTotal.Estimated = basCYVETOUtils.PadMinutesWithZero(strTotalEstimatedTime)
+        grandTotal.Actual = basCYVETOUtils.PadMinutesWithZero(strTotalActualTime)
         ' The grand remainder is the sum of the base and additional remainders. The grand
         ' estimated and actual values come from the ByRef accumulators instead.
-        gTotal.Remainder = basCYVETOUtils.PadMinutesWithZero(GetTimeSumOrDifference(BaseTotal.Remainder, AdditionalTotal.Remainder, SumOrDifference.Sum))
+        grandTotal.Remainder = basCYVETOUtils.PadMinutesWithZero(GetTimeSumOrDifference(BaseTotal.Remainder, AdditionalTotal.Remainder, SumOrDifference.Sum))
 
 
         '------------------------------------------------------------------------------------------------
@@ -383,7 +375,7 @@ Public Class frmReport
 
         BaseTotals = GenerateTotalTable("BasicTotal", BaseTotal.Estimated, BaseTotal.Actual, BaseTotal.Remainder)
         AdditionalTotals = GenerateTotalTable("AdditionalTotal", AdditionalTotal.Estimated, AdditionalTotal.Actual, AdditionalTotal.Remainder)
-        Totals = GenerateTotalTable("GrandTotal", gTotal.Estimated, gTotal.Actual, gTotal.Remainder)
+        Totals = GenerateTotalTable("GrandTotal", grandTotal.Estimated, grandTotal.Actual, grandTotal.Remainder)
 
         xmlDataSet.Tables.Add(BaseTotals)
         xmlDataSet.Tables.Add(AdditionalTotals)
@@ -394,7 +386,7 @@ Public Class frmReport
         '------------------------------------------------------------------------------------------------
         'Add version to XML doc
         '------------------------------------------------------------------------------------------------
-        Dim xmlDoc As System.Xml.XmlDataDocument = XMLUtility.AddVersionInfoToXMLDocument(xmlDataSet, pFolder.Name, strProjectGuid)
+        Dim xmlDoc As System.Xml.XmlDataDocument = XMLUtility.AddVersionInfoToXMLDocument(xmlDataSet, pFolder.Name, strFolderURL)
         '------------------------------------------------------------------------------------------------
 
         Dim xIncidents As XmlNodeList = xmlDoc.DocumentElement.SelectNodes("Incident")
@@ -456,9 +448,7 @@ Public Class frmReport
                                            New XsltArgumentList(), _
                                            sw, _
                                            Nothing)
-        Dim strReport As String
-        strReport = sw.ToString
-        Return strReport
+        Return sw.ToString
 
 
     End Function
@@ -504,9 +494,6 @@ Public Class frmReport
         Dim strRowTotalEstimatedTime As String = "0:00"
         Dim strRowTotalActualTime As String = "0:00"
         Dim strRowTotalRemainder As String = "0:00"
-        Dim strTemp As String
-
-        strTemp = "0:00"
 
         ' Setting RowFilter here replaces any filter the caller had put on the view. After the
         ' call, the view shows only rows matching pFilter.
@@ -573,7 +560,6 @@ Public Class frmReport
         Dim spnHoursTotal As TimeSpan
         Dim spnHoursItem As TimeSpan
         Dim spnTotal As TimeSpan
-        Dim pHours As Double
         Dim strHours As String
 
         'Get minutes
@@ -701,11 +687,11 @@ Public Class frmReport
     Private Sub mnuOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' The theming scope stays active only while the modal options dialog is open.
-        Dim m_EnableTheming As New EnableThemingInScope(True)
+        Dim enableTheming As New EnableThemingInScope(True)
         Dim objOptions As New FrmOptions
         objOptions.CreateControl()
         objOptions.ShowDialog()
-        m_EnableTheming.Dispose()
+        enableTheming.Dispose()
     End Sub
 
     Private Sub mnuKB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
