@@ -199,10 +199,10 @@ Public Class OutlookFolder
 			Dim objItem As Object = Me.mMAPIFolder.Items.Add(Outlook.OlItemType.olPostItem)
 			objNewPost = CType(OutlookItem.Create(objItem), PostItem)
 			objNewPost.Save()
-			Dim varIncident As New GalreZa.Incident(objNewPost)
-			varIncident.SaveUserProperties()
+			Dim objIncident As New GalreZa.Incident(objNewPost)
+			objIncident.SaveUserProperties()
 			objItem = Nothing
-			varIncident = Nothing
+			objIncident = Nothing
 		Catch ex As Exception
 			'Throw error
 			Throw ex
@@ -223,7 +223,7 @@ Public Class OutlookFolder
 	''' </summary>
 	Public Shared Function FindCreateDestinationFolder(ByRef pastrFolderName() As String, Optional ByVal addFolder As Boolean = True, Optional ByVal promptCreate As Boolean = True) As Outlook.MAPIFolder
 
-		Dim lngIndex As Int16
+		Dim intIndex As Int16
 		Dim objSession As Interop.MAPI.Session
 		Dim objStore As Interop.MAPI.InfoStore
 		Dim objFolder As Outlook.MAPIFolder
@@ -259,9 +259,9 @@ Public Class OutlookFolder
 				If addFolder Then
 					' Each pass wraps the folder found so far and descends one level. For the
 					' array {"Public Folders", "A", "B"} that means root, then A, then A\B.
-					For lngIndex = 1 To UBound(pastrFolderName)
+					For intIndex = 1 To UBound(pastrFolderName)
 						objParentFolder = New OutlookFolder(objFolder)
-						objFolder = objParentFolder.FindAndAddFolder(pastrFolderName(lngIndex), promptCreate)
+						objFolder = objParentFolder.FindAndAddFolder(pastrFolderName(intIndex), promptCreate)
 						If objFolder Is Nothing Then
 							'Suppress error if any folder is not created; Nothing is returned after the Logoff below.
 
@@ -353,13 +353,12 @@ Public Class OutlookFolder
 	''' </summary>
 	''' <returns>Folder URL</returns>
 	Public Function GetFolderURL() As String
-		Dim vTempFolderPath As String = mMAPIFolder.FolderPath
 		Dim vFolderPath As String = mMAPIFolder.FolderPath
-		Dim pFolderURL As String = vTempFolderPath
+		Dim pFolderURL As String = vFolderPath
 
 		Dim objFolder As Interop.MAPI.Folder
 		Dim objMessage As Interop.MAPI.Message
-		Dim strServer As String = Configuration.ServerName 'Outlook config handlers are present in framework! :)
+		Dim strServer As String = Configuration.ServerName
 
 		If vFolderPath.StartsWith("\\Public Folders\") Then
 
@@ -392,7 +391,7 @@ Public Class OutlookFolder
 	Public Shared Function ValidateFolderPath(ByRef paDestinationFolder() As String, ByVal pDestinationFolder As String) As Boolean
 		' Rebuilds the ByRef array from the path string and returns whether its store can be
 		' found. Nothing is created, because addFolder is passed as False.
-		Dim lngFolder As Int16 = 0
+		Dim intFolder As Int16 = 0
 		ReDim paDestinationFolder(0)
 
 		Dim objDestinationFolder As Outlook.MAPIFolder
@@ -409,13 +408,13 @@ Public Class OutlookFolder
 				'Expand the array, holding the dest folder names, for the found folder
 				'store name and folder name
 				'----------------------------------------------------------------
-				ReDim Preserve paDestinationFolder(lngFolder)
+				ReDim Preserve paDestinationFolder(intFolder)
 
 				'----------------------------------------------------------------
 				'Add the next folder to the string array
 				'----------------------------------------------------------------
-				paDestinationFolder(lngFolder) = sFolder
-				lngFolder = lngFolder + 1
+				paDestinationFolder(intFolder) = sFolder
+				intFolder = intFolder + 1
 			End If
 		Next
 

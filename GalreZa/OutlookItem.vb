@@ -56,7 +56,7 @@ Public MustInherit Class OutlookItem
 		End Get
 	End Property
 
-	Public ReadOnly CdoPR_WEB_URL As Integer = 1728512030
+	Public ReadOnly CdoPR_WEB_URL As Integer = &H6707001E
 
 	''' <summary>
 	''' Opens its own CDO session on every read and always logs off in Finally. Returns an empty

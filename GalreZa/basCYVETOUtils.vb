@@ -69,8 +69,7 @@ Module basCYVETOUtils
             End If
 
             ' PadLeft only widens and never truncates, so hours of "125" stay as "125:00".
-            Dim TotalTime As String = strHours.PadLeft(2, "0"c) & ":" & strMinutes.PadLeft(2, "0"c)
-            Return TotalTime
+            Return strHours.PadLeft(2, "0"c) & ":" & strMinutes.PadLeft(2, "0"c)
 
         Else : Return Nothing
         End If
@@ -100,8 +99,6 @@ Module basCYVETOUtils
         ' Create the table that holds the Incident info
         Dim dcn As DataColumn
         ' Create the column objects we need
-        dcn = New DataColumn
-
         dcn = New DataColumn
         ' Setup the column definition
         With dcn
@@ -238,7 +235,6 @@ Module basCYVETOUtils
     ''' </summary>
     Public Function AddOutlookItemsToDataView(ByVal pDataTable As DataTable, ByVal pItems As Object) As DataView
 
-        Dim pNo As Boolean = True
         Dim newRow As DataRow
         Dim strAllocatedTo As String
         Dim intEvery As Integer
@@ -308,7 +304,7 @@ Module basCYVETOUtils
                     If Trim(pItems.Item(intEvery).UserProperties("DateCompleted").value) <> String.Empty Then
                         ' Outlook stores an unset date as 1/1/4501, so that value is shown as a
                         ' blank date rather than as a real date.
-                        If pItems.Item(intEvery).UserProperties("DateCompleted").Value <> #1/1/4501# Then
+                        If pItems.Item(intEvery).UserProperties("DateCompleted").Value <> OutlookDateNone Then
                             newRow("DateCompleted") = pItems.Item(intEvery).UserProperties("DateCompleted").Value.ToString
                         Else
                             newRow("DateCompleted") = ""
@@ -405,14 +401,14 @@ Module basCYVETOUtils
     ' adds filler zeros so that the program can parse the time settings and correctly display
     ' the grid
     Public Function PadMinutesWithZero(ByVal Input As String) As String
-        Dim Temp As String()
+        Dim astrParts As String()
 
         If Input.Length > 0 Then
-            Temp = Split(Input, ":")
+            astrParts = Split(Input, ":")
             Try
-                ' Input without a colon has no Temp(1) and lands in the Catch. Any parts after the
+                ' Input without a colon has no astrParts(1) and lands in the Catch. Any parts after the
                 ' second are ignored, so "1:2:3" gives "01:02". For example, "7:5" gives "07:05".
-                Return (Temp(0)).PadLeft(2, "0") & ":" & (Temp(1)).PadLeft(2, "0")
+                Return (astrParts(0)).PadLeft(2, "0") & ":" & (astrParts(1)).PadLeft(2, "0")
             Catch e As IndexOutOfRangeException
                 Dim strInfo As String
                 strInfo = "One of the Incidents you selected has an invalid time of '" & Input & "'" & Environment.NewLine

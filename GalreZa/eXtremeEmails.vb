@@ -237,7 +237,7 @@ Public Class eXtremeEmails
             ' A bar that exists but is not yet held here was persisted from an earlier session, so
             ' its existing buttons are reattached rather than recreated.
             If mobjCommandBar Is Nothing Then
-                mobjCommandBar = gOutlookApp.ActiveExplorer().CommandBars("CYVETO eXtreme Emails!")
+                mobjCommandBar = gOutlookApp.ActiveExplorer().CommandBars(INC_PRO_COMMANDBAR_NAME)
                 CommandBarAddItems(False)
             End If
 
@@ -256,42 +256,42 @@ Public Class eXtremeEmails
             mcmdIncident = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdIncident, 190, "Incident", "Generate Incident from selected item(s)", _
                      MsoButtonStyle.msoButtonIconAndCaption, _
-                     "!<GalreZa>", "CYVETO eXtreme Emails!", gbolRegistered)
+                     INC_ON_ACTION, "CYVETO eXtreme Emails!", gbolRegistered)
 
             mcmdApplyView = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdApplyView, 1020, "Apply View", "Recreate CYVETO eXtreme Emails! Custom View", _
                      MsoButtonStyle.msoButtonIconAndCaption, _
-                     "!<GalreZa>", "RecreateView", gbolRegistered)
+                     INC_ON_ACTION, "RecreateView", gbolRegistered)
 
             mcmdPriorityUp = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdPriorityUp, 38, "Priority Up", "Increment Priority", _
                      MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "PriorityUp", gbolRegistered)
+                    INC_ON_ACTION, "PriorityUp", gbolRegistered)
 
             mcmdPriorityDown = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdPriorityDown, 40, "Priority Down", "Decrement Priority", _
                     MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "PriorityDown", gbolRegistered)
+                    INC_ON_ACTION, "PriorityDown", gbolRegistered)
 
             mcmdReports = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdReports, 593, "Reports", "Reports", _
                     MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "Reports", gbolRegistered)
+                    INC_ON_ACTION, "Reports", gbolRegistered)
 
             mcmdMorningGoals = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdMorningGoals, 45, "Morning Goals", "Morning Goals", _
                     MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "MorningGoals", gbolRegistered)
+                    INC_ON_ACTION, "MorningGoals", gbolRegistered)
 
             mcmdIncidentOptions = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdIncidentOptions, 2135, "Options", "View Options property page", _
                     MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "Options", gbolRegistered)
+                    INC_ON_ACTION, "Options", gbolRegistered)
 
             mcmdExportExcel = mobjCommandBar.Controls.Add(MsoControlType.msoControlButton, , , , False)
             AlterCmdBarButProps(mcmdExportExcel, 263, "Export Selection", "Export Current Selection to a New Excel Spreadsheet", _
                     MsoButtonStyle.msoButtonIconAndCaption, _
-                    "!<GalreZa>", "ExportToExcel", gbolRegistered)
+                    INC_ON_ACTION, "ExportToExcel", gbolRegistered)
 
 
 
@@ -343,7 +343,7 @@ Public Class eXtremeEmails
 
     Private Sub CommandBarCreate()
 
-        mobjCommandBar = gOutlookApp.ActiveExplorer().CommandBars.Add("CYVETO eXtreme Emails!", MsoBarPosition.msoBarTop, , False)
+        mobjCommandBar = gOutlookApp.ActiveExplorer().CommandBars.Add(INC_PRO_COMMANDBAR_NAME, MsoBarPosition.msoBarTop, , False)
         ' Kept hidden until the buttons are added. HandleCommandBar makes it visible at the end.
         mobjCommandBar.Visible = False
     End Sub
@@ -357,7 +357,7 @@ Public Class eXtremeEmails
 
         intNumberOfCommandBars = mcmdBars.Count
         For intCurCmdBarCount = 1 To intNumberOfCommandBars
-            If "CYVETO eXtreme Emails!" = mobjExplorer.CommandBars( _
+            If INC_PRO_COMMANDBAR_NAME = mobjExplorer.CommandBars( _
                 intCurCmdBarCount).Name Then
 
                 Return True
@@ -424,7 +424,6 @@ Public Class eXtremeEmails
         Dim objMAPIFolder As MAPIFolder
         Dim i As Integer
         Dim explorerSelectionCount As Integer
-        Dim Criteria As String
 
         Try
 
@@ -441,8 +440,7 @@ Public Class eXtremeEmails
                 explorerSelectionCount = gOutlookApp.ActiveExplorer().Selection.Count
             Catch ex As COMException
                 'Check if the explorer is still open before incrementing the count
-                If ex.Message = "The Explorer has been closed and cannot be used for further operations." _
-                + " Review your code and restart Outlook." Then
+                If ex.Message = ErrorOutlookExplorerClosed Then
                     MessageBox.Show("You cannot create an Incident in this folder.", _
                      strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -461,7 +459,6 @@ Public Class eXtremeEmails
 
                     objIncident = New Incident(objOutlookItem)
 
-                    Dim ShowExistingForm As Integer = 1
                     ' At most one incident form per item. If one is already open it is brought to
                     ' the front instead of opening a second.
                     If Not objIncident.IsFormOpen Then
@@ -714,26 +711,26 @@ Public Class eXtremeEmails
     End Sub
 
     Public Sub ApplyView()
-        Dim pstrLogPath As String
+        Dim strAddInPath As String
 
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim pstrXPath As String
-            Dim oObject As OutlookFolder = _
+            Dim strViewXMLFile As String
+            Dim objFolder As OutlookFolder = _
                     New OutlookFolder((gOutlookApp.ActiveExplorer.CurrentFolder))
 
-            pstrLogPath = AppDomain.CurrentDomain.BaseDirectory
-            pstrXPath = IO.Path.Combine(pstrLogPath, "GalreZaViewXML.xml")
+            strAddInPath = AppDomain.CurrentDomain.BaseDirectory
+            strViewXMLFile = IO.Path.Combine(strAddInPath, "GalreZaViewXML.xml")
             ' The view definition is read from GalreZaViewXML.xml in the add-in base folder.
             ' Without it nothing is changed, and the Finally block still resets the cursor.
-            If Not File.Exists(pstrXPath) Then
-                MessageBox.Show(pstrXPath & " was not found. Please check if the file exists.", _
+            If Not File.Exists(strViewXMLFile) Then
+                MessageBox.Show(strViewXMLFile & " was not found. Please check if the file exists.", _
                 strProductName, MessageBoxButtons.OK)
 
                 Exit Sub
             End If
 
-            Dim objStream As StreamReader = New StreamReader(pstrXPath)
+            Dim objStream As StreamReader = New StreamReader(strViewXMLFile)
 
 
             Dim pstrViewXML As String = objStream.ReadToEnd()
@@ -741,9 +738,9 @@ Public Class eXtremeEmails
             objStream.Close()
             ' Applied to the folder that was current at the time of the click, under the view name
             ' GalreZa.
-            oObject.CreateIncidentPROView(pstrViewXML, "GalreZa")
+            objFolder.CreateIncidentPROView(pstrViewXML, "GalreZa")
 
-            oObject = Nothing
+            objFolder = Nothing
 
         Finally
             Cursor.Current = Cursors.Default
@@ -859,7 +856,7 @@ Public Class eXtremeEmails
         ' the bar is not found, so it is built afresh with new buttons.
         mcmdBars = mobjExplorer.CommandBars
         mobjCommandBar = Nothing
-        gOutlookApp.ActiveExplorer.CommandBars("CYVETO eXtreme Emails!").Delete()
+        gOutlookApp.ActiveExplorer.CommandBars(INC_PRO_COMMANDBAR_NAME).Delete()
 
         HandleCommandBar()
 

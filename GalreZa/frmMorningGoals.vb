@@ -375,7 +375,7 @@ Public Class frmMorningGoals
 
         Catch ex As System.Runtime.InteropServices.COMException
             ' This closed-explorer COM error leaves count at 0. Any other COM error propagates.
-            If ex.Message = "The Explorer has been closed and cannot be used for further operations. Review your code and restart Outlook." Then
+            If ex.Message = ErrorOutlookExplorerClosed Then
 
             Else
                 Throw ex
