@@ -319,12 +319,11 @@ Public Class Incident
         Dim numChar As Integer
 
         ' One Random serves every call, so IDs made in quick succession differ.
-        Dim rnd As Random = mRandom
 
         Do
             ' Draws that fall between the digits and the letters are discarded and redrawn, so
             ' only the characters 1-9 and letters are kept.
-            newLetter = rnd.Next(49, 91)
+            newLetter = mRandom.Next(49, 91)
             Select Case newLetter
                 Case 49 To 57, 65 To 90 '1-9, A-Z
                     GetIncidentID += Chr(newLetter)
@@ -369,10 +368,9 @@ Public Class Incident
 
     Private Function ConvertOutlookNoneToBlankString(ByVal pValue As Object) As Object
 
-        ' The fixed tick value is the one SaveUserProperties writes in place of an empty date, so
-        ' a date field saved blank comes back as an empty string here. Both places must use the
-        ' same value.
-        If pValue = New DateTime(1420062624000000000) Then
+        ' OutlookDateNone is what SaveUserProperties writes in place of an empty date, so a date
+        ' field saved blank comes back as an empty string here.
+        If pValue = OutlookDateNone Then
             Return String.Empty
         End If
 
@@ -391,9 +389,7 @@ Public Class Incident
 
         Try
 
-            Dim count As Integer = 0
             For Each objIncidentProperty In mIncidentProperties.Values
-                count += 1
                 With objIncidentProperty
                     Select Case .PropertyType
                         Case VariantType.Short
@@ -432,10 +428,10 @@ Public Class Incident
                             If TypeOf .PropertyValue Is String Then
                                 'Convert the blank string back into the appropriate Outlook Value
                                 If .PropertyValue = String.Empty Then
-                                    ' This is the same tick value that
-                                    ' ConvertOutlookNoneToBlankString turns back into an empty
-                                    ' string on load, so a blank date survives a save and reload.
-                                    objUserProperty.Value = New DateTime(1420062624000000000)
+                                    ' ConvertOutlookNoneToBlankString turns OutlookDateNone back
+                                    ' into an empty string on load, so a blank date survives a
+                                    ' save and reload.
+                                    objUserProperty.Value = OutlookDateNone
                                 Else
                                     objUserProperty.Value = .PropertyValue
                                 End If
@@ -481,16 +477,13 @@ Public Class Incident
     End Function
 
     Private Function AddPropertyToItem(ByVal pPropertyName As String, ByVal pPropertyType As Microsoft.Office.Interop.Outlook.OlUserPropertyType) As Object
-        Dim objUserProperty As Microsoft.Office.Interop.Outlook.UserProperty
-
         Try
             'Add or replace userproperty with new value
             If Not mMailItem.UserProperties(pPropertyName) Is Nothing Then
                 mMailItem.UserProperties(pPropertyName).Delete()
             End If
 
-            objUserProperty = mMailItem.UserProperties.Add(pPropertyName, pPropertyType)
-            Return objUserProperty
+            Return mMailItem.UserProperties.Add(pPropertyName, pPropertyType)
 
         Catch oCOMEx As System.Runtime.InteropServices.COMException
             ' For this one message the function returns Nothing, and SaveUserProperties then marks
@@ -502,7 +495,7 @@ Public Class Incident
         End Try
     End Function
 
-    Public Function GetEmailOfSender() As String
+    Public Function GetSenderName() As String
         Return mMailItem.SenderName
     End Function
 
@@ -544,7 +537,7 @@ Public Class Incident
                 .Item("AllocatedTo").PropertyValue = Replace(CType(OutlookItem, MailItem).To, " www.vendor.example", "")
             End If
 
-            .Item("RequestedBy").PropertyValue = Replace(GetEmailOfSender(), " www.vendor.example", "")
+            .Item("RequestedBy").PropertyValue = Replace(GetSenderName(), " www.vendor.example", "")
 
             .Item("EntryID").PropertyValue = OutlookItem.EntryID.ToString()
             .Item("StoreID").PropertyValue = OutlookItem.Parent.StoreID.ToString
@@ -558,9 +551,8 @@ Public Class Incident
                 End If
 
             ElseIf TypeOf OutlookItem Is PostItem Then
-                ' When SentOn equals this date, DateRequested keeps its empty default. CDate
-                ' parses the literal using the current culture's date format.
-                If CType(OutlookItem, PostItem).SentOn <> CDate("1/01/4501") Then
+                ' When SentOn is Outlook's "no date", DateRequested keeps its empty default.
+                If CType(OutlookItem, PostItem).SentOn <> OutlookDateNone Then
                     .Item("DateRequested").PropertyValue = CType(OutlookItem, PostItem).SentOn
                 End If
             End If
@@ -570,19 +562,19 @@ Public Class Incident
     Public Sub MoveMailItem(ByRef pobjMAPISession As Interop.MAPI.Session, ByVal pobjFolder As Microsoft.Office.Interop.Outlook.MAPIFolder)
         Dim objDestination As Microsoft.Office.Interop.Outlook.MAPIFolder
         Dim objMailItem As Object
-        Dim objMailItemTagged As OutlookItem
+        Dim objItemToMove As OutlookItem
 
         Try
-            'Exchange issues means that we have to re-obtain the properties for the mailItem from pobjMAPISession.
+            'Exchange issues means that we have to re-obtain the properties for the mailItem from the Outlook session.
             'If we just use the properties stored in the class, then the incorrect folders are passed and Little Exchange Bear falls over
             objDestination = gOutlookApp.Session.GetFolderFromID(pobjFolder.EntryID, pobjFolder.StoreID)
             ' Both the folder and the item are looked up again by ID from the application session,
             ' not taken from the stored references.
             objMailItem = gOutlookApp.Session.GetItemFromID(OutlookItem.EntryID, OutlookItem.Parent.StoreID)
 
-            objMailItemTagged = Global.GalreZa.OutlookItem.Create(objMailItem)
+            objItemToMove = Global.GalreZa.OutlookItem.Create(objMailItem)
 
-            objMailItemTagged.Move(objDestination)
+            objItemToMove.Move(objDestination)
             Try
                 ' This is set on the folder passed in, not on the re-obtained destination.
                 pobjFolder.InAppFolderSyncObject = True

@@ -8,8 +8,8 @@ Partial Friend Class frmIncident
   Inherits CYVETO.Framework.WindowsUI.BaseForm
 
   Private Sub CompleteIncident()
-    Dim IsErrorCode As Boolean
-    Dim SendMail As Boolean = True
+    Dim blnError As Boolean
+    Dim blnSendMail As Boolean = True
     Dim objDestinationFolder As Outlook.MAPIFolder
     Dim objOutlookDestinationFolder As OutlookFolder
     Dim blnCouldNotFindFolder As Boolean = False
@@ -23,12 +23,12 @@ Partial Friend Class frmIncident
       End If
 
       ' Replies cannot be made to items in the Outbox. The user either aborts or completes
-      ' without a reply (SendMail False).
-      If mIncident.OutlookItem.Parent.FolderPath.ToString.StartsWith(gOutlookApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderOutbox).FolderPath) Then
+      ' without a reply (blnSendMail False).
+      If mIncident.OutlookItem.Parent.FolderPath.StartsWith(gOutlookApp.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderOutbox).FolderPath) Then
         If MessageBox.Show("You cannot send a reply to items in the Outbox. Complete the Incident anyway?", "Cannot send a reply", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) <> DialogResult.OK Then
           Exit Sub
         Else
-          SendMail = False
+          blnSendMail = False
         End If
       End If
 
@@ -56,7 +56,7 @@ Partial Friend Class frmIncident
             ' User properties are saved before the status changes or the item moves. If saving
             ' fails, nothing is moved and no reply is drafted.
             If Not mIncident.SaveUserProperties() Then
-              IsErrorCode = True
+              blnError = True
               Exit Sub
             End If
 
@@ -83,7 +83,7 @@ Partial Friend Class frmIncident
 
             If objDestinationFolder Is Nothing And Me.chkSendReply.Checked Then
               If MessageBox.Show("Could not find destination folder, incident was not moved." & Environment.NewLine & " Do you still want to send a reply?", strProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> DialogResult.OK Then
-                SendMail = False
+                blnSendMail = False
                 blnCouldNotFindFolder = True
               ElseIf objDestinationFolder Is Nothing And Not Me.chkSendReply.Checked Then
                 'issue just a warning here.. either way the item will not be moved - which the user would be aware already
@@ -91,7 +91,7 @@ Partial Friend Class frmIncident
                 blnCouldNotFindFolder = True
               End If
             Else
-              Dim objCYVETOIncPROs As GalreZa.eXtremeEmails = eXtremeEmails.GetInstance
+              eXtremeEmails.GetInstance()
 
               If Not blnCouldNotFindFolder Then
                 ' The move happens only when zsCompleted was found.
@@ -110,14 +110,14 @@ Partial Friend Class frmIncident
             End If
 
             ' The form closes unless drafting the reply failed.
-            If Me.chkSendReply.Checked And SendMail Then
+            If Me.chkSendReply.Checked And blnSendMail Then
               If SendReply(mIncident.OutlookItem) Then
                 If Configuration.SoundFile <> "" Then SimpleSound.Play(Configuration.SoundFile, False)
               Else
-                IsErrorCode = True
+                blnError = True
               End If
             End If
-            If Not IsErrorCode Then
+            If Not blnError Then
               Me.Close()
             End If
           End If
@@ -143,8 +143,8 @@ Partial Friend Class frmIncident
     Dim strDestinationFolder As String
     Dim strMsg As String
     Dim strHTMLBody As String
-    Dim intStartHTMLBody As Integer
-    Dim intEndHTMLBody As Integer
+    Dim intBodyTagStart As Integer
+    Dim intBodyTagEnd As Integer
     Dim strSignature As String
 
     With pOutlookItem
@@ -182,19 +182,19 @@ Partial Friend Class frmIncident
                       "<br><b>Actual Time</b> (hh:mm): " & strActualTime & " <br>----- <a href=""http://www.fabrikam.example/eXtremeEmails/"">www.fabrikam.example/eXtremeEmails/</a> ----- </font>"
 
 
-          strHTMLBody = objReplyEmail.HTMLBody.ToString
-          intStartHTMLBody = strHTMLBody.ToLower().IndexOf("<body")
+          strHTMLBody = objReplyEmail.HTMLBody
+          intBodyTagStart = strHTMLBody.ToLower().IndexOf("<body")
           ' IndexOf(">", start) + 1 is the index just past the opening body tag. For
           ' "<html><body>x", "<body" is at 6 and ">" at 11, so the summary is spliced in at 12,
           ' right before "x".
-          intEndHTMLBody = strHTMLBody.ToLower().IndexOf(">", intStartHTMLBody) + 1
+          intBodyTagEnd = strHTMLBody.ToLower().IndexOf(">", intBodyTagStart) + 1
 
           ' A value of 0 means no closing bracket followed "<body", so the summary goes ahead of
           ' the whole HTML instead.
-          If intEndHTMLBody > 1 Then
+          If intBodyTagEnd > 1 Then
             ' Splicing after the opening body tag keeps the head and the quoted text intact and
             ' puts the summary at the top of the reply.
-            objReplyEmail.HTMLBody = strHTMLBody.Substring(0, intEndHTMLBody) & strMsg & strHTMLBody.Substring(intEndHTMLBody, strHTMLBody.ToString.Length - intEndHTMLBody)
+            objReplyEmail.HTMLBody = strHTMLBody.Substring(0, intBodyTagEnd) & strMsg & strHTMLBody.Substring(intBodyTagEnd, strHTMLBody.Length - intBodyTagEnd)
           Else
             objReplyEmail.HTMLBody = strMsg & strHTMLBody
           End If
@@ -300,9 +300,7 @@ Partial Friend Class frmIncident
   End Sub
 
   Private Sub txtDestinationFolder_TextValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDestinationFolder.Validated
-    Dim bln As Boolean
-
-    bln = OutlookFolder.ValidateFolderPath(mastrDestinationFolder, txtDestinationFolder.Text)
+    OutlookFolder.ValidateFolderPath(mastrDestinationFolder, txtDestinationFolder.Text)
   End Sub
 
   Private Sub cmbPriority_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPriority.SelectedIndexChanged
@@ -443,9 +441,9 @@ Partial Friend Class frmIncident
     arrTime = Split(sender.Text, ":")
 
     Try
-      Dim strHr As Integer = CType(arrTime.GetValue(0), Integer)
-      Dim strMin As Integer = CType(arrTime.GetValue(1), Integer)
-      If strMin > 59 Then
+      Dim intHours As Integer = CType(arrTime.GetValue(0), Integer)
+      Dim intMinutes As Integer = CType(arrTime.GetValue(1), Integer)
+      If intMinutes > 59 Then
         Me.ErrorProvider1.SetError(sender, "Minutes Should be less than 60")
         Return True
       End If

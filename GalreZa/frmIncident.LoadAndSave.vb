@@ -112,7 +112,7 @@ Partial Friend Class frmIncident
         ' Show Complete instead of Save if the Incident is to be completed
         ' and is not already completed
 
-        strSourceFolder = mIncident.OutlookItem.Parent.FolderPath.ToString.Trim
+        strSourceFolder = mIncident.OutlookItem.Parent.FolderPath.Trim
 
         strDestinationFolder = txtDestinationFolder.Text.Trim
 
@@ -168,7 +168,7 @@ Partial Friend Class frmIncident
                     dtpDateCompleted.Checked = True
                 Else
                     ' A date that is never shown is used while the picker stays unchecked.
-                    dtpDateCompleted.Value = CDate("1/1/4501")
+                    dtpDateCompleted.Value = OutlookDateNone
                     dtpDateCompleted.Checked = False
                 End If
                 dtpDateCompleted.Format = DateTimePickerFormat.Short
@@ -219,7 +219,7 @@ Partial Friend Class frmIncident
         End With
 
         'Get history information
-        txtCurrentUser.Text = "" & Environ("USERNAME") & "/" & Environ("COMPUTERNAME")
+        txtCurrentUser.Text = Environ("USERNAME") & "/" & Environ("COMPUTERNAME")
         txtEmpUpdated.Text = txtCurrentUser.Text
         txtDateUpdated.Text = CStr(Now)
 
@@ -363,13 +363,13 @@ Partial Friend Class frmIncident
                 frmStatusDialog = New StatusDialog
                 frmStatusDialog.CreateControl()
                 frmStatusDialog.Show()
-                CType(objThemingScope, IDisposable).Dispose()
+                objThemingScope.Dispose()
 
                 frmStatusDialog.Begin(0, 100)
 
                 ' This uses the same rule as ChangeOKText, so the action taken matches the OK
                 ' button's caption.
-                strSourceFolder = mIncident.OutlookItem.Parent.FolderPath.ToString.Trim
+                strSourceFolder = mIncident.OutlookItem.Parent.FolderPath.Trim
 
                 ' Complete the Incident if the dateCompleted is filled in and the
                 ' Incident is not already in the Completed Folder
@@ -394,10 +394,8 @@ Partial Friend Class frmIncident
 
     End Sub
 
-    ' purpose : insert log record in a log file as specified in eXtremeMailLogFile
+    ' purpose : insert log record in a log file as specified in eXtremeEmailLogFile
     '     date: 2003.08.11
-    ' purpose : truncate subject to 50 characters so it fits in the log
-    '     date: 2003.08.14
     Private Sub InsertIntoLogFile( _
         ByVal pstrSubject As String, _
         ByVal pstrMoveToFolderName As String, _
@@ -454,9 +452,8 @@ Partial Friend Class frmIncident
         End If
 
         'from eMail 
-        strFrom = String.Empty
-        strFrom = mIncident.GetEmailOfSender()
-        ' GetEmailOfSender may return Nothing, and the log row needs a string.
+        strFrom = mIncident.GetSenderName()
+        ' GetSenderName may return Nothing, and the log row needs a string.
         If strFrom Is Nothing Then strFrom = ""
 
         'Write details to XML file. 
@@ -599,11 +596,11 @@ Partial Friend Class frmIncident
         Next
     End Function
 
-    ' Purpose:  to make sure that a time like  2 is turned into 2:00
+    ' Purpose:  to make sure that a time like  2 is turned into 02:00
     Private Function FormatSingleFigureTime(ByVal pInput As String) As String
         Dim strNewString As String = pInput
 
-        ' Only a non-blank value without a colon is changed. For example, "2" becomes "2:00" and
+        ' Only a non-blank value without a colon is changed. For example, "2" becomes "02:00" and
         ' "2:5" is left as it is.
         If Trim(pInput) <> String.Empty AndAlso pInput.IndexOf(":") = -1 Then
             strNewString = PadMinutesWithZero(strNewString & ":00")
@@ -719,7 +716,7 @@ Partial Friend Class frmIncident
 
             ' The update stamp is refreshed before IsValidAndGetControlValues copies it into the
             ' incident.
-            txtEmpUpdated.Text = "" & Environ("USERNAME") & "/" & Environ("COMPUTERNAME")
+            txtEmpUpdated.Text = Environ("USERNAME") & "/" & Environ("COMPUTERNAME")
             txtDateUpdated.Text = CStr(Now)
 
             frmStatusDialog.SetText("Getting Values from Screen")

@@ -32,7 +32,7 @@ Partial Friend Class frmIncident
     Dim reg As Regex
     ''' <summary>
     ''' Created as each form instance is built, before the constructor body runs, so its events
-    ''' can be handled from the start and it lives as long as the form.
+    ''' can be handled from the start; cmdOK_Click replaces it before each save or completion.
     ''' </summary>
     Private WithEvents frmStatusDialog As New CYVETO.Status.StatusDialog
 
