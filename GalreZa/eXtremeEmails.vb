@@ -491,8 +491,8 @@ Public Class eXtremeEmails
                 End If
             Next
 
-        Catch COMException As COMException
-            Select Case COMException.ErrorCode
+        Catch exCom As COMException
+            Select Case exCom.ErrorCode
                 Case -2147467260
                     MessageBox.Show("You must select YES to enable CYVETO eXtreme Emails! to access the email message." _
                     & System.Environment.NewLine _
@@ -509,18 +509,18 @@ Public Class eXtremeEmails
                 ' Ignored without a message.
                 Case 364 'New Mail arrived while we process it
                 Case -2044460779
-                    MessageBox.Show(COMException.Message, _
+                    MessageBox.Show(exCom.Message, _
                     strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Case -2147221227
                     MessageBox.Show("Connection was lost to the Exchange Server", _
                         strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Case Else
-                    If COMException.Message.StartsWith("The Microsoft Exchange Server computer is not available") Or _
-                         COMException.Message.StartsWith("Network problems are preventing") Then
-                        MessageBox.Show(COMException.Message, _
+                    If exCom.Message.StartsWith("The Microsoft Exchange Server computer is not available") Or _
+                         exCom.Message.StartsWith("Network problems are preventing") Then
+                        MessageBox.Show(exCom.Message, _
                             strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
-                        MessageBox.Show("Error:" + System.Environment.NewLine() + COMException.Message() + System.Environment.NewLine() + COMException.StackTrace, _
+                        MessageBox.Show("Error:" + System.Environment.NewLine() + exCom.Message() + System.Environment.NewLine() + exCom.StackTrace, _
                             strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
             End Select
@@ -826,7 +826,7 @@ Public Class eXtremeEmails
                 MessageBox.Show("Please select the items you wish to export to Excel", "Cannot export selection", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
-        Catch COMException As COMException
+        Catch exCom As COMException
             ' Any COM failure during export is reported as a missing selection.
             MessageBox.Show("Please select the items you wish to export to Excel", "Cannot export selection", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally

@@ -103,7 +103,7 @@ Public Class frmMorningGoals
     ''' Base Form Load
     ''' </summary>
     Private Sub frmMorningGoals_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim [NameSpace] As [NameSpace]
+        Dim mapiNameSpace As [NameSpace]
         Dim pMapiFolder As MAPIFolder
 
         Dim pNode As TreeNode
@@ -130,10 +130,10 @@ Public Class frmMorningGoals
             mLocalSelection = dsLocalSelection.Tables("MGCheck")
             mPublicSelection = dsPublicSelection.Tables("MGCheck")
 
-            [NameSpace] = gOutlookApp.GetNamespace("MAPI")
+            mapiNameSpace = gOutlookApp.GetNamespace("MAPI")
 
             ' Load Inbox
-            pMapiFolder = [NameSpace].GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox)
+            pMapiFolder = mapiNameSpace.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox)
 
             ' Add this folder to global track for later release
             mMapiFolders.Add(pMapiFolder)
@@ -162,7 +162,7 @@ Public Class frmMorningGoals
             If eXtremeEmails.GetInstance.CanAccessExchange Then
                 Try
                     ' Load Public Folders
-                    pMapiFolder = [NameSpace].GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olPublicFoldersAllPublicFolders)
+                    pMapiFolder = mapiNameSpace.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olPublicFoldersAllPublicFolders)
                     If pMapiFolder Is Nothing Then
                         Exit Sub
                     End If
@@ -182,7 +182,7 @@ Public Class frmMorningGoals
                 End Try
             Else
                 'Not online so replace folder tree with favourites only.
-                oPublicFolders = [NameSpace].Folders("Public Folders")
+                oPublicFolders = mapiNameSpace.Folders("Public Folders")
                 ' Offline, only Favorites is shown. If it is missing, a red placeholder node
                 ' stands in, and tvFolders_AfterChecked refuses to tick it.
                 Try
@@ -244,7 +244,7 @@ Public Class frmMorningGoals
             MessageBox.Show(ex.Message & vbNewLine & "Or cannot access Exchange Server", strProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Arrow
-            ReleaseComObject([NameSpace])
+            ReleaseComObject(mapiNameSpace)
         End Try
     End Sub
 
@@ -601,6 +601,6 @@ Public Class frmMorningGoals
     End Structure
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim x As MorningGoalsGenerator = New MorningGoalsGenerator()
+        Dim generator As MorningGoalsGenerator = New MorningGoalsGenerator()
     End Sub
 End Class
