@@ -510,7 +510,7 @@ Public Class MorningGoalsGenerator
             For columnIndex As Integer = 0 To originalDataset.Tables(table.TableName).Columns.Count - 1
                 ' Outlook uses 1/1/4501 as its "no date" value, so it is written as empty. Both
                 ' sides are formatted in the current culture.
-                If originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName = "DateRequired" And table.Rows(rowIndex)(columnIndex).ToString() = New Date(4501, 1, 1).ToString() Then
+                If originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName = "DateRequired" And table.Rows(rowIndex)(columnIndex).ToString() = OutlookDateNone.ToString() Then
                     itemElement.SetAttribute(originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName, "")
                 Else
                     itemElement.SetAttribute(originalDataset.Tables(table.TableName).Columns(columnIndex).ColumnName, CStr(table.Rows(rowIndex)(columnIndex)))
