@@ -9,7 +9,6 @@ Public Class FileList
         Dim i As Integer
         For Each file In files
             dataSetToFill.ReportList.AddReportListRow(file.FullName, System.IO.Path.GetFileNameWithoutExtension(file.Name), i)
-            i += 1
         Next
     End Function
 End Class

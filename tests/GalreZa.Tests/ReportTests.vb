@@ -49,6 +49,28 @@ Public Class ReportTests
         Assert.That(body, Does.Contain("14:30").And.Contain("17:30"))
     End Sub
 
+    ''' <summary>
+    ''' Every stylesheet in Reports\ is an e-mail report: with a second one beside the shipped one,
+    ''' the list holds a row for each and either of them mails its report.
+    ''' </summary>
+    <Test()> _
+    Public Sub EachStylesheetInTheReportsFolderMailsItsReport()
+        Dim reports As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports")
+        Dim second As String = Path.Combine(reports, "Weekly Digest.xsl")
+        File.Copy(Path.Combine(reports, "Release Summary.xsl"), second)
+        Try
+            For index As Integer = 0 To 1
+                Dim form As frmReport = OpenReport("Website\Release 1.0", index)
+                Assert.AreEqual(5, form.ReportList.Items.Count)
+                form.btnOK.PerformClick()
+                Assert.AreEqual("Release Summary \\Public Folders\All Public Folders\Website\Release 1.0 - Message", Inspector().Text)
+                TestHost.StopOutlook()
+            Next
+        Finally
+            File.Delete(second)
+        End Try
+    End Sub
+
     <Test()> _
     Public Sub ReleaseSummaryOfASelectionHoldsOnlyTheSelectedItem()
         Dim form As frmReport = OpenReport("Website\Release 1.1", 0)
